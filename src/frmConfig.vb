@@ -21,7 +21,7 @@ Public Class frmConfig
         ComboBoxSimple.DataSource = PublicVar.ComboSimplebus
         ComboBoxComel.DataSource = PublicVar.ComboComelbus
         ComboBoxCodAlfanum.DataSource = PublicVar.ComboSimplebusAlfaNum
-        ComboBoxSbBridetia.DataSource = PublicVar.ComboSimplebusBridetia
+        ComboBoxSbBridetia.DataSource = PublicVar.ComboSimplebusImmotec
         ComboBoxSbTop.DataSource = PublicVar.ComboSimplebusTop
         CheckForPorts()
         LoadSettings()

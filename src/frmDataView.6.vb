@@ -531,7 +531,7 @@ Partial Public Class frmDataView
             TabAvanzate.Enabled = False
             TabControl1.Refresh()
 
-            Me.Text = Text92(Language) + " - " + ComboBelvatix(Articolo) + " - COM" + COMPort.ToString()
+            Me.Text = Text92(Language) + " - " + ComboComelbus(Articolo) + " - COM" + COMPort.ToString()
         End If
 
         If MultiDownload Then

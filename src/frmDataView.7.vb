@@ -2,7 +2,6 @@ Imports System
 Imports System.IO
 Imports System.Data
 Imports Art1249Services
-Imports _1249.My
 Imports System.Management
 
 Partial Public Class frmDataView
@@ -66,9 +65,9 @@ Partial Public Class frmDataView
                             MsgBox(PublicVar.Text145(PublicVar.Language), MsgBoxStyle.Critical, Application.ProductName)
                         End Try
                     End If
-                    If dlg.CbColKeyImmotec.SelectedIndex > 0 Then
+                    If dlg.CbColKeyBridetia.SelectedIndex > 0 Then
                         Try
-                            Row("ImmotecKey") = Tab.Rows(nI).Item(dlg.CbColKeyImmotec.SelectedIndex - 1)
+                            Row("BridetiaKey") = Tab.Rows(nI).Item(dlg.CbColKeyBridetia.SelectedIndex - 1)
                         Catch
                             MsgBox(PublicVar.Text146(PublicVar.Language), MsgBoxStyle.Critical, Application.ProductName)
                         End Try

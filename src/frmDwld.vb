@@ -1,5 +1,8 @@
 Public Class frmDwld
     Public nByteRx As Byte
+    ' Frames go out as the characters STX ... ETX; the PublicVar constants are numbers.
+    Private Const STX As String = ChrW(2)
+    Private Const ETX As String = ChrW(3)
     Friend WithEvents CommPort As Rs232 = New Rs232
 
     Private Sub btnDwld_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDwld.Click
@@ -1371,7 +1374,7 @@ Public Class frmDwld
                     nByteRx = 30
                     WaitCfg = True
 
-                ElseIf CommPort.InputStream(1) = Asc(CMD_ChCodIndBridetia) Or CommPort.InputStream(1) = Asc(CMD_ChCodIndBridetia_Top) Then
+                ElseIf CommPort.InputStream(1) = Asc(CMD_ChCodIndImmotec) Or CommPort.InputStream(1) = Asc(CMD_ChCodIndImmotec_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
                         SysType = 1
@@ -1381,7 +1384,7 @@ Public Class frmDwld
                     SysMode = 5
                     nByteRx = 30
                     WaitCfg = True
-                ElseIf CommPort.InputStream(1) = Asc(CMD_ChStandardBridetia) Or CommPort.InputStream(1) = Asc(CMD_ChStandardBridetia_Top) Then
+                ElseIf CommPort.InputStream(1) = Asc(CMD_ChStandardImmotec) Or CommPort.InputStream(1) = Asc(CMD_ChStandardImmotec_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
                         SysType = 1

@@ -34,7 +34,7 @@ Partial Public Class frmSet
         Dim myItemArray() As String = New String() {"Auto", "Italiano", "English", "Francais", "Deutsch", "Portugues", "Dansk", "Suomi", "Nederlands", "Espanol", "Svenska", "Norsk"}
         'default selection is set to "Auto"
         Me.CboBox1.DataSource = myItemArray
-        Me.CboBox1.SelectedItem = 0
+        Me.CboBox1.SelectedIndex = 0
         'the combobox to use for the range selection the articulation number 
         Me.ComboBoxSimple.DataSource = PublicVar.ComboSimplebus
         Me.ComboBoxComel.DataSource = PublicVar.ComboComelbus
@@ -706,6 +706,7 @@ Partial Public Class frmSet
     End Sub
 
     Private Sub TxtBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtBox1.TextChanged
-
+        PublicVar.XMLPath = TxtBox1.Text
+        PublicVar.FileName = Path.GetFileName(PublicVar.XMLPath)
     End Sub
 End Class

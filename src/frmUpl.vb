@@ -780,13 +780,13 @@ endloop1:
                   Case 5 'Immotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("ImmotecKey") = Mid$(Record, 6 + MaxCaratteri + 2, 1)
+                     dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 2, 1)
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri + 2 + 1, 5)
                      DecodeNameString = 0
                   Case 6 'StandardImmotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("ImmotecKey") = Mid$(Record, 6 + MaxCaratteri + 1, 1)
+                     dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 1, 1)
                      DecodeNameString = 0
                   Case Else
                      DecodeNameString = 2
@@ -823,14 +823,14 @@ endloop1:
                   Case 5 'Immotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("ImmotecKey") = Mid$(Record, 6 + MaxCaratteri + 2, 1)
+                     dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 2, 1)
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri + 2 + 1, 5)
                      dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 2 + 1 + 5, 3))
                      DecodeNameString = 0
                   Case 6 'StandardImmotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("ImmotecKey") = Mid$(Record, 6 + MaxCaratteri + 1, 1)
+                     dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 1, 1)
                      dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 1 + 1 + 6, 3))
                      DecodeNameString = 0
                   Case Else

@@ -1,0 +1,68 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The start as a user goes through it: frmSet, then frmDataView with the chosen list.
+''' </summary>
+Public Class StartTests
+
+    ''' <summary>Writes a names list file with the given rows of name and code.</summary>
+    Public Shared Function WriteList(ByVal ParamArray rows() As String) As String
+        Dim file = Path.Combine(Path.GetTempPath(), "list" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim xml As New Text.StringBuilder("<DSTypedNames>")
+        For i = 0 To rows.Length - 1 Step 2
+            xml.Append("<Name><Utente>" & rows(i) & "</Utente><Codice>" & rows(i + 1) & "</Codice></Name>")
+        Next
+        IO.File.WriteAllText(file, xml.Append("</DSTypedNames>").ToString())
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' Goes through frmSet with Simplebus, Art. 3340 - 3342, Standard and the list file, then
+    ''' Next, and returns the main window that opens.
+    ''' </summary>
+    Public Shared Function StartWith(ByVal listFile As String) As frmDataView
+        PublicVar.dsName.Clear()
+        PublicVar.dsPwd.Clear()
+        PublicVar.dsName.AcceptChanges()
+        PublicVar.dsChanged = False
+        Dim setForm As New frmSet()
+        setForm.Show()
+        Pump()
+        setForm.CboBox1.SelectedIndex = 2
+        setForm.RdBtn3.Checked = True
+        setForm.RdBtnSbStandard.Checked = True
+        setForm.ComboBoxSimple.SelectedIndex = 0
+        setForm.RdBtn5.Checked = True
+        setForm.TxtBox1.Text = listFile
+        setForm.BtnAHEAD.PerformClick()
+        Pump()
+        Return FindForm(Of frmDataView)()
+    End Function
+
+    ''' <summary>Closes every open form without the program's exit prompt.</summary>
+    Public Shared Sub CloseAll()
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub NextShowsTheListOfTheChosenFile()
+        Run(Sub()
+                Reset()
+                Dim view = StartWith(WriteList("ROSSI", "1", "BIANCHI", "2", "VERDI", "3"))
+                Try
+                    Assert.NotNull(view)
+                    Assert.True(view.Visible)
+                    Assert.Equal(New String() {"ROSSI", "BIANCHI", "VERDI"}, PublicVar.dtName.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Utente"))).ToArray())
+                    Assert.Equal(3, view.BindingContext(view.DataGrid1.DataSource).Count)
+                    Assert.Equal(0, PublicVar.SysMode)
+                    Assert.Equal(1, PublicVar.SysType)
+                    Assert.Empty(Messages)
+                Finally
+                    CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
+End Class

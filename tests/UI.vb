@@ -1,0 +1,141 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Test helper: runs the program's forms on one UI thread and answers their modal dialogs and
+''' message boxes, so that no dialog hangs a test run. A message box that no answer takes is
+''' recorded in Messages and closed with its first button.
+''' </summary>
+Public Module UI
+
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private uiThread As Thread
+    Private WithEvents ticker As System.Windows.Forms.Timer
+    Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly answers As New List(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
+
+    ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
+    ''' <summary>Runs body on the UI thread and waits for it; its exception is rethrown here.</summary>
+    Public Sub Run(ByVal body As Action, Optional ByVal seconds As Integer = 90)
+        SyncLock work
+            If uiThread Is Nothing Then
+                uiThread = New Thread(AddressOf Loop_) With {.IsBackground = True}
+                uiThread.SetApartmentState(ApartmentState.STA)
+                uiThread.Start()
+            End If
+        End SyncLock
+        Dim failure As Exception = Nothing
+        Dim done As New ManualResetEventSlim()
+        work.Add(Sub()
+                     Try
+                         body()
+                     Catch ex As Exception
+                         failure = ex
+                     End Try
+                     done.Set()
+                 End Sub)
+        If Not done.Wait(seconds * 1000) Then Throw New TimeoutException("The UI did not finish; open forms: " & String.Join(", ", OpenFormNames()))
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    Private Sub Loop_()
+        ticker = New System.Windows.Forms.Timer With {.Interval = 50}
+        ticker.Start()
+        For Each a In work.GetConsumingEnumerable()
+            a()
+        Next
+    End Sub
+
+    Private Function OpenFormNames() As List(Of String)
+        Dim names As New List(Of String)
+        Try
+            For Each f As Form In Application.OpenForms
+                names.Add(f.GetType().Name & "(" & f.Text & ")")
+            Next
+        Catch
+        End Try
+        Return names
+    End Function
+
+    ''' <summary>Clears the recorded messages and any answer left over.</summary>
+    Public Sub Reset()
+        Messages.Clear()
+        answers.Clear()
+    End Sub
+
+    ''' <summary>Answers the next modal form of type T that opens with act.</summary>
+    Public Sub Answer(Of T As Form)(ByVal act As Action(Of T))
+        answers.Add(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) act(DirectCast(f, T))))
+    End Sub
+
+    ''' <summary>Answers the next message box with the button that gives result.</summary>
+    Public Sub AnswerMessage(ByVal result As DialogResult)
+        answers.Add(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(AddressOf IsMessageBox,
+            Sub(f)
+                Messages.Add(MessageText(f))
+                ClickButton(f, result)
+            End Sub))
+    End Sub
+
+    ''' <summary>Processes the UI thread's events for the given time.</summary>
+    Public Sub Pump(Optional ByVal milliseconds As Integer = 300)
+        Dim watch = Diagnostics.Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While watch.ElapsedMilliseconds < milliseconds
+    End Sub
+
+    Public Function IsMessageBox(ByVal f As Form) As Boolean
+        Return f.GetType().Name = "MessageBoxForm"
+    End Function
+
+    Public Function MessageText(ByVal f As Form) As String
+        Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If field Is Nothing Then Return f.Text
+        Return CStr(field.GetValue(f))
+    End Function
+
+    Public Sub ClickButton(ByVal f As Form, ByVal result As DialogResult)
+        For Each c As Control In f.Controls
+            Dim b = TryCast(c, Button)
+            If b IsNot Nothing AndAlso b.DialogResult = result Then
+                b.PerformClick()
+                Exit Sub
+            End If
+        Next
+        f.DialogResult = result
+    End Sub
+
+    ''' <summary>Returns the open form of type T.</summary>
+    Public Function FindForm(Of T As Form)() As T
+        For Each f As Form In Application.OpenForms
+            If TypeOf f Is T Then Return DirectCast(f, T)
+        Next
+        Return Nothing
+    End Function
+
+    Private Sub ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ticker.Tick
+        Dim forms As New List(Of Form)
+        For Each f As Form In Application.OpenForms
+            forms.Add(f)
+        Next
+        handled.RemoveWhere(Function(f) Not f.Visible)
+        For Each f In forms
+            If Not f.Visible OrElse Not f.Modal OrElse handled.Contains(f) Then Continue For
+            handled.Add(f)
+            Dim taken = answers.FirstOrDefault(Function(a) a.Item1(f))
+            If taken IsNot Nothing Then
+                answers.Remove(taken)
+                taken.Item2.Invoke(f)
+            ElseIf IsMessageBox(f) Then
+                Messages.Add(MessageText(f))
+                Dim first = f.Controls.OfType(Of Button)().FirstOrDefault()
+                If first IsNot Nothing Then first.PerformClick() Else f.Close()
+            End If
+        Next
+    End Sub
+
+End Module
