@@ -109,6 +109,12 @@ Public Module UI
         f.DialogResult = result
     End Sub
 
+    ''' <summary>Clicks toolbar button index of bar as a user does.</summary>
+    Public Sub ClickToolBar(ByVal bar As ToolBar, ByVal index As Integer)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(bar.Buttons(index))})
+        Pump(100)
+    End Sub
+
     ''' <summary>Returns the open form of type T.</summary>
     Public Function FindForm(Of T As Form)() As T
         For Each f As Form In Application.OpenForms
@@ -129,7 +135,9 @@ Public Module UI
             Dim taken = answers.FirstOrDefault(Function(a) a.Item1(f))
             If taken IsNot Nothing Then
                 answers.Remove(taken)
-                taken.Item2.Invoke(f)
+                ' Run from the dialog's own message loop, not inside this Tick, so that a dialog
+                ' the answer opens is answered too.
+                f.BeginInvoke(taken.Item2, f)
             ElseIf IsMessageBox(f) Then
                 Messages.Add(MessageText(f))
                 Dim first = f.Controls.OfType(Of Button)().FirstOrDefault()
