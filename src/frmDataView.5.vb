@@ -172,6 +172,13 @@ Partial Public Class frmDataView
             MsgBox(ex2.ToString(), MsgBoxStyle.Exclamation, Application.ProductName)
         End Try
     End Sub
+    ''' <summary>
+    ''' The node's path. On a root drive "/" FullPath begins "/" &amp; PathSeparator, which Mono
+    ''' reads as a network path, so that pair is made one "/".
+    ''' </summary>
+    Private Function NodePath(ByVal nod As TreeNode) As String
+        Return nod.FullPath.Replace("/" & TreeView.PathSeparator, "/")
+    End Function
     Private Sub AddFolders(ByVal nod As TreeNode)
         ' Procedura per aggiungere cartelle nel treeview
         Dim strDirPath As String
@@ -179,7 +186,7 @@ Partial Public Class frmDataView
 
         ' FullPath joins node texts with the tree's PathSeparator, so node texts must stay the
         ' bare folder and drive names for the result to be a valid path.
-        For Each strDirPath In Directory.GetDirectories(nod.FullPath)
+        For Each strDirPath In Directory.GetDirectories(NodePath(nod))
             nod1 = nod.Nodes.Add(Path.GetFileName(strDirPath))
             nod1.Tag = ItemType.Directory
             ' Aggiunge il nodo dummy alla cartella appena aggiunta 
@@ -193,7 +200,7 @@ Partial Public Class frmDataView
         Dim FileObj As FileInfo
 
 
-        For Each strFilePath In Directory.GetFiles(nod.FullPath)
+        For Each strFilePath In Directory.GetFiles(NodePath(nod))
 
             ' limita la visualizazzione dei file a soli xml
             FileObj = New FileInfo(strFilePath)
@@ -212,7 +219,7 @@ Partial Public Class frmDataView
         If Not TreeView.SelectedNode Is Nothing Then
             If TreeView.SelectedNode.Tag = ItemType.File Then
                 If GestNames Then
-                    XMLPath = TreeView.SelectedNode.FullPath
+                    XMLPath = NodePath(TreeView.SelectedNode)
                     FileName = Path.GetFileName(XMLPath)
 
                     ' When AddDataset is set, rows are appended to those already loaded, and with
@@ -233,7 +240,7 @@ Partial Public Class frmDataView
                     ' SetColumnProperty(False) at the end reapplies them.
                     ResetColumnProperty()
                     LoadingFile = True
-                    dsName.ReadXml(TreeView.SelectedNode.FullPath)
+                    dsName.ReadXml(NodePath(TreeView.SelectedNode))
                     dsName.AcceptChanges()
 
                     ' A merged list has no single file behind it, so this marker makes SaveDataset
@@ -269,7 +276,7 @@ Partial Public Class frmDataView
 
                 ElseIf GestPasswords Then
 
-                    XMLPwdPath = TreeView.SelectedNode.FullPath
+                    XMLPwdPath = NodePath(TreeView.SelectedNode)
                     FileNamePwd = Path.GetFileName(XMLPwdPath)
 
                     If Not AddDataset Then
@@ -286,7 +293,7 @@ Partial Public Class frmDataView
 
                     ResetColumnPwdProperty()
                     LoadingFile = True
-                    dsPwd.ReadXml(TreeView.SelectedNode.FullPath)
+                    dsPwd.ReadXml(NodePath(TreeView.SelectedNode))
                     dsPwd.AcceptChanges()
 
 

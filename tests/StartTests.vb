@@ -39,10 +39,10 @@ Public Class StartTests
         Return FindForm(Of frmDataView)()
     End Function
 
-    ''' <summary>Closes every open form without the program's exit prompt.</summary>
+    ''' <summary>Hides every open form, without the program's exit prompt.</summary>
     Public Shared Sub CloseAll()
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
+            f.Hide()
         Next
     End Sub
 

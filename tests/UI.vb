@@ -115,12 +115,9 @@ Public Module UI
         Pump(100)
     End Sub
 
-    ''' <summary>Returns the open form of type T.</summary>
+    ''' <summary>Returns the last shown visible form of type T.</summary>
     Public Function FindForm(Of T As Form)() As T
-        For Each f As Form In Application.OpenForms
-            If TypeOf f Is T Then Return DirectCast(f, T)
-        Next
-        Return Nothing
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) f.Visible)
     End Function
 
     Private Sub ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ticker.Tick
