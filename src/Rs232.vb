@@ -3,8 +3,8 @@ Imports System.IO.Ports
 ''' <summary>
 ''' Serial port of the Art.1249B interface on System.IO.Ports.SerialPort; port n is "COM" &amp; n.
 ''' Characters travel as single bytes (codes 0 to 255) both ways. A Read that does not get its
-''' bytes within Timeout returns -1 and sets PublicVar.timeoutPort, which ends the callers' wait
-''' loops. TxCompleted is raised when each Write has been handed to the port.
+''' bytes within Timeout, or reads a closed port, returns -1 and sets PublicVar.timeoutPort, which
+''' ends the callers' wait loops. TxCompleted is raised when each Write has been handed to the port.
 ''' </summary>
 Public Class Rs232
 
@@ -50,7 +50,7 @@ Public Class Rs232
             Return mPort.RtsEnable
         End Get
         Set(ByVal value As Boolean)
-            mPort.RtsEnable = value
+            If IsOpen Then mPort.RtsEnable = value
         End Set
     End Property
 
@@ -80,7 +80,10 @@ Public Class Rs232
         Dim got As Integer = 0
         Dim watch As Stopwatch = Stopwatch.StartNew()
         While got < count
-            If mPort.BytesToRead > 0 Then
+            If Not IsOpen Then
+                PublicVar.timeoutPort = True
+                Return -1
+            ElseIf mPort.BytesToRead > 0 Then
                 got += mPort.Read(buffer, got, Math.Min(count - got, mPort.BytesToRead))
             ElseIf watch.ElapsedMilliseconds >= Timeout Then
                 PublicVar.timeoutPort = True
@@ -103,7 +106,7 @@ Public Class Rs232
     End Sub
 
     Public Sub ClearInputBuffer()
-        mPort.DiscardInBuffer()
+        If IsOpen Then mPort.DiscardInBuffer()
     End Sub
 
 End Class

@@ -24,7 +24,7 @@ Public Class LayoutTests
     Public Sub EveryControlLiesInsideItsParentUncovered()
         Run(Sub()
                 Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI", "1"))
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"))
                 Try
                     Dim faults As New List(Of String)
                     CheckChildren(view, faults)
@@ -45,7 +45,7 @@ Public Class LayoutTests
     Public Sub ToolBarButtonsAreClickedWhereTheyAreDrawn()
         Run(Sub()
                 Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI", "1"))
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"))
                 Try
                     Dim bar = view.ToolBar1
                     Dim rects = bar.Buttons.Cast(Of ToolBarButton)().Select(Function(b) b.Rectangle).ToList()
@@ -76,7 +76,7 @@ Public Class LayoutTests
         File.WriteAllText(Path.Combine(folder, "b.txt"), "")
         Run(Sub()
                 Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI", "1"))
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"))
                 Try
                     Dim node = view.TreeView.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "/")
                     For Each part In folder.Split("/"c).Where(Function(p) p <> "")

@@ -6,7 +6,7 @@ Public Class MainWindowTests
     Private Shared Sub WithList(ByVal body As Action(Of frmDataView))
         Run(Sub()
                 Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI", "1", "BIANCHI", "2", "VERDI", "3"))
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1", "BIANCHI;2", "VERDI;3"))
                 Try
                     body(view)
                 Finally

@@ -5,22 +5,32 @@
 ''' </summary>
 Public Class StartTests
 
-    ''' <summary>Writes a names list file with the given rows of name and code.</summary>
+    Private Shared ReadOnly Fields() As String = {"Utente", "Codice", "CodiceInd", "Plot", "BridetiaKey"}
+
+    ''' <summary>
+    ''' Writes a names list file; each row gives name;code;indirect code;zone;key, and an empty
+    ''' or missing field is left out.
+    ''' </summary>
     Public Shared Function WriteList(ByVal ParamArray rows() As String) As String
         Dim file = Path.Combine(Path.GetTempPath(), "list" & Guid.NewGuid().ToString("N") & ".xml")
         Dim xml As New Text.StringBuilder("<DSTypedNames>")
-        For i = 0 To rows.Length - 1 Step 2
-            xml.Append("<Name><Utente>" & rows(i) & "</Utente><Codice>" & rows(i + 1) & "</Codice></Name>")
+        For Each row In rows
+            xml.Append("<Name>")
+            Dim values = row.Split(";"c)
+            For i = 0 To values.Length - 1
+                If values(i) <> "" Then xml.Append("<" & Fields(i) & ">" & values(i) & "</" & Fields(i) & ">")
+            Next
+            xml.Append("</Name>")
         Next
         IO.File.WriteAllText(file, xml.Append("</DSTypedNames>").ToString())
         Return file
     End Function
 
     ''' <summary>
-    ''' Goes through frmSet with Simplebus, Art. 3340 - 3342, Standard and the list file, then
-    ''' Next, and returns the main window that opens.
+    ''' Goes through frmSet with the list file and the choice that choose makes (Simplebus, Art.
+    ''' 3340 - 3342, Standard when it is Nothing), then Next, and returns the main window.
     ''' </summary>
-    Public Shared Function StartWith(ByVal listFile As String) As frmDataView
+    Public Shared Function StartWith(ByVal listFile As String, Optional ByVal choose As Action(Of frmSet) = Nothing) As frmDataView
         PublicVar.dsName.Clear()
         PublicVar.dsPwd.Clear()
         PublicVar.dsName.AcceptChanges()
@@ -32,6 +42,7 @@ Public Class StartTests
         setForm.RdBtn3.Checked = True
         setForm.RdBtnSbStandard.Checked = True
         setForm.ComboBoxSimple.SelectedIndex = 0
+        If choose IsNot Nothing Then choose(setForm)
         setForm.RdBtn5.Checked = True
         setForm.TxtBox1.Text = listFile
         setForm.BtnAHEAD.PerformClick()
@@ -50,7 +61,7 @@ Public Class StartTests
     Public Sub NextShowsTheListOfTheChosenFile()
         Run(Sub()
                 Reset()
-                Dim view = StartWith(WriteList("ROSSI", "1", "BIANCHI", "2", "VERDI", "3"))
+                Dim view = StartWith(WriteList("ROSSI;1", "BIANCHI;2", "VERDI;3"))
                 Try
                     Assert.NotNull(view)
                     Assert.True(view.Visible)
