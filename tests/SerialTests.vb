@@ -154,4 +154,142 @@ Public Class SerialTests
                                    End Sub)
     End Sub
 
+    ''' <summary>Starts the program with article (SB Standard), goes to tab and runs body there.</summary>
+    Private Shared Sub OnTab(ByVal article As Integer, ByVal tab As Func(Of frmDataView, TabPage), ByVal body As Action(Of frmDataView), Optional ByVal choose As Action(Of frmSet) = Nothing)
+        Run(Sub()
+                Reset()
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"), Sub(f)
+                                                                                     If choose IsNot Nothing Then choose(f)
+                                                                                     f.ComboBoxSimple.SelectedIndex = article
+                                                                                 End Sub)
+                Try
+                    view.TabControl1.SelectedTab = tab(view)
+                    Pump(100)
+                    Assert.Same(tab(view), view.TabControl1.SelectedTab)
+                    body(view)
+                    Pump(100)
+                Finally
+                    StartTests.CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData(5, "1A2B", "001A2B")>
+    <InlineData(6, "4711", "004711")>
+    Public Sub DownloadPasswordsReachTheModule(ByVal article As Integer, ByVal password As String, ByVal expected As String)
+        WithModule("simplebus", 0, Sub(device)
+                                       OnTab(article, Function(v) v.TabPassword,
+                                             Sub(view)
+                                                 PublicVar.dtPwd.Rows.Add(password)
+                                                 PublicVar.dtPwd.Rows.Add("123")
+                                                 Answer(Of frmDwld)(Sub(f)
+                                                                        f.btnDwld.PerformClick()
+                                                                        f.btnAnnulla.PerformClick()
+                                                                    End Sub)
+                                                 view.BtnDownloadPwd.PerformClick()
+                                             End Sub)
+                                       Assert.Equal(PublicVar.Text41(PublicVar.Language), Messages.Last())
+                                       Assert.Equal(New String() {expected, "000123"}.OrderBy(Function(p) p), Stored(device).Passwords.OrderBy(Function(p) p))
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadMessagesReachTheModule()
+        WithModule("simplebus", 0, Sub(device)
+                                       OnTab(5, Function(v) v.TabAvanzate,
+                                             Sub(view)
+                                                 view.CBEnWelcomeMess.Checked = True
+                                                 view.TbWelcMsg.Text = "WELCOME" & vbCrLf & "HOME"
+                                                 view.CBEnInsertCodeMess.Checked = True
+                                                 view.RbCh14InsCodeMess.Checked = True
+                                                 view.TbInsCodeMsg.Text = "CODE"
+                                                 view.CBEnScrollNamesMess.Checked = True
+                                                 view.TbScrollNamesMsg.Text = "NAMES"
+                                                 view.CBEnFindNamesMess.Checked = True
+                                                 view.RbCh14FindNamesMess.Checked = True
+                                                 view.TbFindNamesMsg.Text = "FIND"
+                                                 Answer(Of frmDwld)(Sub(f)
+                                                                        f.btnDwld.PerformClick()
+                                                                        f.btnAnnulla.PerformClick()
+                                                                    End Sub)
+                                                 view.BtnDownloadAdv.PerformClick()
+                                             End Sub)
+                                       Assert.Equal(PublicVar.Text41(PublicVar.Language), Messages.Last())
+                                       Dim m = Stored(device).Messages
+                                       Assert.Equal(New String() {"J", "L", "M", "P"}, m.Keys.ToArray())
+                                       Assert.Equal("WELCOME   HOME".PadRight(40), m("J"))
+                                       Assert.Equal("CODE" & vbNullChar & Space(15), m("L"))
+                                       Assert.Equal("NAMES" & vbNullChar & Space(18), m("M"))
+                                       Assert.Equal("FIND" & vbNullChar & Space(9), m("P"))
+                                   End Sub)
+    End Sub
+
+    ''' <summary>Starts the program with choose and uploads from the module.</summary>
+    Private Shared Sub Upload(ByVal choose As Action(Of frmSet), Optional ByVal before As Action(Of frmDataView) = Nothing, Optional ByVal passwords As Boolean = False)
+        Run(Sub()
+                Reset()
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"), choose)
+                Try
+                    If before IsNot Nothing Then before(view)
+                    Answer(Of frmUpl)(Sub(f) f.btnUpl.PerformClick())
+                    If passwords Then
+                        view.TabControl1.SelectedTab = view.TabPassword
+                        view.BtnUploadPwd.PerformClick()
+                    Else
+                        view.BtnUpload.PerformClick()
+                    End If
+                    Pump(100)
+                Finally
+                    StartTests.CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UploadBringsNamesWithKeyAndZone()
+        WithModule("top", 5, Sub(device)
+                                 device.Names.Add(New DirectoryModule.Entry With {.Name = "NERI", .Code = 4, .CodeInd = "00321", .Plot = 12, .Key = "2"})
+                                 device.Names.Add(New DirectoryModule.Entry With {.Name = "GIALLI", .Code = 5, .CodeInd = "00654", .Plot = 34, .Key = "1"})
+                                 device.Save()
+                                 Upload(Choice("top", 5))
+                                 Assert.Equal(PublicVar.Text37(PublicVar.Language), Messages.Last())
+                                 Assert.Equal(New String() {"NERI;4;00321;12;2", "GIALLI;5;00654;34;1"},
+                                              PublicVar.dtName.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(";", r("Utente"), r("Codice"), r("CodiceInd"), r("Plot"), r("BridetiaKey"))).ToArray())
+                                 Assert.Equal(2, Stored(device).Names.Count)
+                             End Sub, 16)
+    End Sub
+
+    <Fact>
+    Public Sub UploadWithDeleteLeavesTheModuleEmpty()
+        WithModule("simplebus", 0, Sub(device)
+                                       device.Names.Add(New DirectoryModule.Entry With {.Name = "NERI", .Code = 4})
+                                       device.Passwords.Add("00ABCD")
+                                       device.Save()
+                                       Upload(Nothing, Sub(view)
+                                                           Answer(Of frmConfig)(Sub(f)
+                                                                                    f.ChkBoxCancNomi.Checked = True
+                                                                                    f.btnOK.PerformClick()
+                                                                                End Sub)
+                                                           ClickToolBar(view.ToolBar1, 5)
+                                                       End Sub)
+                                       Assert.Equal(PublicVar.Text37(PublicVar.Language), Messages.Last())
+                                       Assert.Equal("NERI", PublicVar.dtName.Rows(0)("Utente"))
+                                       Assert.Empty(Stored(device).Names)
+                                       Assert.Single(Stored(device).Passwords)
+                                   End Sub)
+        PublicVar.UplMode = 0
+    End Sub
+
+    <Fact>
+    Public Sub UploadBringsPasswords()
+        WithModule("simplebus", 0, Sub(device)
+                                       device.Passwords.AddRange({"00ABCD", "001234"})
+                                       device.Save()
+                                       Upload(Sub(f) f.ComboBoxSimple.SelectedIndex = 5, Nothing, True)
+                                       Assert.Equal(PublicVar.Text37(PublicVar.Language), Messages.Last())
+                                       Assert.Equal(New String() {"00ABCD", "001234"}, PublicVar.dtPwd.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codice"))).ToArray())
+                                   End Sub)
+    End Sub
+
 End Class
