@@ -15,4 +15,5 @@ mono "$here/stubs/DirectoryModule/bin/Debug/net48/DirectoryModule.exe" --port 1 
 module=$!
 trap 'kill $module 2>/dev/null' EXIT
 sleep 1
+export MONO_HELP_VIEWER=${MONO_HELP_VIEWER:-xdg-open}
 LD_PRELOAD=$here/stubs/bin/pty_shim.so MONO_IOMAP=all mono 1249.exe

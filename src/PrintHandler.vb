@@ -70,7 +70,7 @@ Public Class PrintHandler
                 Dim text As String
                 If row Is Nothing Then text = col.Caption Else text = row(c).ToString()
                 If LineThreshold > 0 AndAlso text.Length > LineThreshold Then text = text.Substring(0, LineThreshold)
-                g.DrawString(text, f, Brushes.Black, New RectangleF(x, y, width, f.GetHeight(g) * 3))
+                g.DrawString(text, f, Brushes.Black, x, y)
                 lines = Math.Max(lines, text.Split(ControlChars.Lf).Length)
                 x += width
             End If
