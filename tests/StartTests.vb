@@ -50,10 +50,18 @@ Public Class StartTests
         Return FindForm(Of frmDataView)()
     End Function
 
-    ''' <summary>Hides every open form, without the program's exit prompt.</summary>
+    ''' <summary>
+    ''' Hides every open form, without the program's exit prompt; the grids of a hidden main
+    ''' window let go of the shared lists, so that no edit left in them reaches the next test.
+    ''' </summary>
     Public Shared Sub CloseAll()
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Hide()
+            Dim view = TryCast(f, frmDataView)
+            If view IsNot Nothing Then
+                view.DataGrid1.DataSource = Nothing
+                view.DataGridPwd.DataSource = Nothing
+            End If
         Next
     End Sub
 

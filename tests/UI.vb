@@ -12,6 +12,9 @@ Public Module UI
     Private uiThread As Thread
     Private WithEvents ticker As System.Windows.Forms.Timer
     Private ReadOnly handled As New HashSet(Of Form)
+    ' Every form the tests met stays referenced: under Mono the finalizer of an unreachable
+    ' dialog lays out its owner, whose fonts may already be finalized, and that kills the run.
+    Private ReadOnly kept As New List(Of Form)
     Private ReadOnly answers As New List(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
 
     ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
@@ -79,6 +82,36 @@ Public Module UI
             End Sub))
     End Sub
 
+    ''' <summary>Answers the next file dialog with path and its Open or Save button.</summary>
+    Public Sub AnswerFile(ByVal file As String)
+        answers.Add(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) f.GetType().FullName.StartsWith("System.Windows.Forms.CommonDialog"),
+            Sub(f)
+                f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+            End Sub))
+    End Sub
+
+    ''' <summary>
+    ''' Types text into box as the keyboard does: each character goes through the box's KeyPress
+    ''' handlers and, when they let it pass, lands at the caret. Returns the characters refused.
+    ''' </summary>
+    Public Function Type(ByVal box As TextBoxBase, ByVal text As String) As Integer
+        Dim refused = 0
+        For Each c In text
+            Dim args As New KeyPressEventArgs(c)
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {args})
+            If args.Handled Then
+                refused += 1
+            ElseIf c = ControlChars.Cr Then
+                box.SelectedText = vbCrLf
+            Else
+                box.SelectedText = c
+            End If
+        Next
+        Pump(50)
+        Return refused
+    End Function
+
     ''' <summary>Processes the UI thread's events for the given time.</summary>
     Public Sub Pump(Optional ByVal milliseconds As Integer = 300)
         Dim watch = Diagnostics.Stopwatch.StartNew()
@@ -124,6 +157,7 @@ Public Module UI
         Dim forms As New List(Of Form)
         For Each f As Form In Application.OpenForms
             forms.Add(f)
+            If Not kept.Contains(f) Then kept.Add(f)
         Next
         handled.RemoveWhere(Function(f) Not f.Visible)
         For Each f In forms

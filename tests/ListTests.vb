@@ -1,0 +1,340 @@
+Imports System.Reflection
+
+''' <summary>
+''' The jobs of the main window on the names and password lists that need no serial port, and
+''' the rules they rest on.
+''' </summary>
+Public Class ListTests
+
+    Private Shared Sub WithView(ByVal rows As String, ByVal body As Action(Of frmDataView), Optional ByVal choose As Action(Of frmSet) = Nothing)
+        Run(Sub()
+                Reset()
+                Dim view = StartTests.StartWith(StartTests.WriteList(rows.Split("|"c)), choose)
+                Try
+                    body(view)
+                Finally
+                    StartTests.CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
+    Private Shared Function Column(ByVal name As String) As String()
+        Return PublicVar.dtName.Rows.Cast(Of DataRow)().Where(Function(r) r.RowState <> DataRowState.Deleted).Select(Function(r) If(IsDBNull(r(name)), "", CStr(r(name)))).ToArray()
+    End Function
+
+    Private Shared Function GridColumns(ByVal grid As DataGrid) As String()
+        Return grid.TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle)().Select(Function(c) c.MappingName).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ConfigurationChangesTheColumnsAndRules()
+        WithView("ROSSI;1;123", Sub(view)
+                                    Assert.Equal(New String() {"Utente", "Codice"}, GridColumns(view.DataGrid1))
+                                    Answer(Of frmConfig)(Sub(f)
+                                                             f.RdBtnSbIndNome.Checked = True
+                                                             f.btnOK.PerformClick()
+                                                         End Sub)
+                                    view.MnuGenerale.PerformClick()
+                                    Pump(100)
+                                    Assert.Equal(1, PublicVar.SysMode)
+                                    Assert.Equal(New String() {"Utente", "Codice", "CodiceInd"}, GridColumns(view.DataGrid1))
+                                    Assert.True(PublicVar.dtName.CodiceIndColumn.Unique)
+                                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenReplacesTheListAndSumAppendsTheNext()
+        Dim second = StartTests.WriteList("NERI;4", "GIALLI;5")
+        Dim third = StartTests.WriteList("BLU;6")
+        WithView("ROSSI;1", Sub(view)
+                                AnswerFile(second)
+                                view.MnuApri.PerformClick()
+                                Pump(100)
+                                Assert.Equal(New String() {"NERI", "GIALLI"}, Column("Utente"))
+                                Assert.Equal(second, PublicVar.XMLPath)
+                                ClickToolBar(view.ToolBar1, 10)
+                                Try
+                                    AnswerFile(third)
+                                    ClickToolBar(view.ToolBar1, 0)
+                                    Assert.Equal(New String() {"NERI", "GIALLI", "BLU"}, Column("Utente"))
+                                    Assert.StartsWith(PublicVar.Text29(PublicVar.Language) & "3 / ", view.StatusBar1.Panels(1).Text)
+                                    Assert.Equal("NotAValidPath", PublicVar.XMLPath)
+                                Finally
+                                    ClickToolBar(view.ToolBar1, 10)
+                                End Try
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickInTheTreeOpensTheList()
+        Dim file = StartTests.WriteList("NERI;4", "GIALLI;5")
+        WithView("ROSSI;1", Sub(view)
+                                Dim node = view.TreeView.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "/")
+                                For Each part In file.Split("/"c).Where(Function(p) p <> "")
+                                    node.Expand()
+                                    node = node.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = part)
+                                Next
+                                view.TreeView.SelectedNode = node
+                                GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view.TreeView, New Object() {EventArgs.Empty})
+                                Pump(100)
+                                Assert.Equal(New String() {"NERI", "GIALLI"}, Column("Utente"))
+                                Assert.Equal(file, PublicVar.XMLPath.Replace("\", "/"))
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TooManyNamesForTheModelWarn()
+        Dim big = StartTests.WriteList(Enumerable.Range(1, 1000).Select(Function(i) "N" & i & ";1").ToArray())
+        WithView("ROSSI;1", Sub(view)
+                                Assert.Equal(999, PublicVar.MaxNOMI)
+                                AnswerFile(big)
+                                view.MnuApri.PerformClick()
+                                Pump(100)
+                                Assert.Equal(1000, PublicVar.nRecord)
+                                Assert.Contains(PublicVar.Text31(PublicVar.Language), Messages)
+                            End Sub, Sub(f) f.ComboBoxSimple.SelectedIndex = 2)
+    End Sub
+
+    <Fact>
+    Public Sub VerifyAcceptsAGoodList()
+        WithView("ROSSI;1|BIANCHI;2", Sub(view)
+                                          view.BtnVerifica.PerformClick()
+                                          Pump(100)
+                                          Assert.Equal(PublicVar.Text123(PublicVar.Language), Messages.Single())
+                                      End Sub)
+    End Sub
+
+    ''' <summary>Each fault that Verifica finds, with the cell it marks and its message.</summary>
+    <Theory>
+    <InlineData(0, "ROSSI;1|ROSSI;2", 1, "Utente", "Nome duplicato", "124")>
+    <InlineData(0, "ABCDEFGHIJKLMNOPQRSTU;1", 0, "Utente", "Nome troppo lungo", "126")>
+    <InlineData(0, "Rossi;1", 0, "Utente", "Nome errato", "126")>
+    <InlineData(0, ";5", 0, "Utente", "Nome mancante", "126")>
+    <InlineData(0, "ROSSI;241", 0, "Codice", "Codice errato", "82")>
+    <InlineData(1, "ROSSI;1;12A", 0, "CodiceInd", "Codice errato", "126")>
+    <InlineData(1, "ROSSI;1;123|BIANCHI;2;123", 1, "CodiceInd", "Codice Indiretto duplicato", "126")>
+    <InlineData(6, "ROSSI;1;;;3", 0, "BridetiaKey", "Chiave Bridetia errata", "126")>
+    Public Sub VerifyMarksTheFaultyCell(ByVal mode As Integer, ByVal rows As String, ByVal row As Integer, ByVal field As String, ByVal mark As String, ByVal message As String)
+        WithView(rows, Sub(view)
+                           view.BtnVerifica.PerformClick()
+                           Pump(100)
+                           Dim text = CType(GetType(PublicVar).GetField("Text" & message).GetValue(Nothing), String())(PublicVar.Language)
+                           Assert.Contains(Messages, Function(m) m.StartsWith(text))
+                           Assert.Equal(mark, PublicVar.dtName.Rows(row).GetColumnError(field))
+                       End Sub, Sub(f)
+                                    Dim radios = New RadioButton() {f.RdBtnSbStandard, f.RdBtnSbIndNome, f.RdBtnSbInd, f.RdBtnSbCodIndAlfaNumNome, f.RdBtnSbCodIndAlfaNum, f.RdBtnSbImmotecInd, f.RdBtnSbStandardImmotec}
+                                    radios(mode).Checked = True
+                                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesTheFileAndSaveAsAnother()
+        Dim other = Path.Combine(Path.GetTempPath(), "saved" & Guid.NewGuid().ToString("N") & ".xml")
+        WithView("ROSSI;1", Sub(view)
+                                Dim file = PublicVar.XMLPath
+                                PublicVar.dtName.Rows(0)("Utente") = "NERI"
+                                ClickToolBar(view.ToolBar1, 1)
+                                Assert.Contains("<Utente>NERI</Utente>", IO.File.ReadAllText(file))
+                                Assert.False(PublicVar.dsName.HasChanges())
+                                AnswerFile(other)
+                                view.MnuSaveAs.PerformClick()
+                                Pump(100)
+                                Assert.Equal(other, PublicVar.XMLPath)
+                                Assert.Contains("<Utente>NERI</Utente>", IO.File.ReadAllText(other))
+                            End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData(True, "NERI")>
+    <InlineData(False, "ROSSI")>
+    Public Sub OpeningAnotherFileAsksToSaveTheChanges(ByVal save As Boolean, ByVal stored As String)
+        Dim second = StartTests.WriteList("BLU;6")
+        WithView("ROSSI;1", Sub(view)
+                                Dim file = PublicVar.XMLPath
+                                PublicVar.dtName.Rows(0)("Utente") = "NERI"
+                                Answer(Of frmReqToSave)(Sub(f) If save Then f.btnOk.PerformClick() Else f.btnNo.PerformClick())
+                                AnswerFile(second)
+                                ClickToolBar(view.ToolBar1, 0)
+                                Assert.Contains("<Utente>" & stored & "</Utente>", IO.File.ReadAllText(file))
+                                Assert.Equal(New String() {"BLU"}, Column("Utente"))
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CancelOnTheSavePromptKeepsTheListFromUpload()
+        WithView("ROSSI;1", Sub(view)
+                                PublicVar.dtName.Rows(0)("Utente") = "NERI"
+                                Answer(Of frmReqToSave)(Sub(f) f.btnAnnulla.PerformClick())
+                                view.BtnUpload.PerformClick()
+                                Pump(100)
+                                Assert.Null(FindForm(Of frmUpl)())
+                                Assert.Equal(New String() {"NERI"}, Column("Utente"))
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SortByNameCodeAndIndirectCode()
+        WithView("VERDI;2;300|BIANCHI;3;100|ROSSI;1;200", Sub(view)
+                                                              ClickToolBar(view.ToolBar1, 9)
+                                                              Assert.Equal(New String() {"BIANCHI", "ROSSI", "VERDI"}, Column("Utente"))
+                                                              view.RBOrdCodSB.Checked = True
+                                                              Assert.Equal(New String() {"ROSSI", "VERDI", "BIANCHI"}, Column("Utente"))
+                                                              view.RBOrdCodInd.Checked = True
+                                                              Assert.Equal(New String() {"BIANCHI", "ROSSI", "VERDI"}, Column("Utente"))
+                                                          End Sub, Sub(f) f.RdBtnSbIndNome.Checked = True)
+    End Sub
+
+    <Fact>
+    Public Sub ComelbusSortsByZoneThenCode()
+        WithView("VERDI;2;;20|BIANCHI;3;;10|ROSSI;1;;20", Sub(view)
+                                                              view.RBOrdCodSB.Checked = True
+                                                              Assert.Equal(New String() {"BIANCHI", "ROSSI", "VERDI"}, Column("Utente"))
+                                                          End Sub, Sub(f)
+                                                                       f.RdBtn0.Checked = True
+                                                                       f.RadioButton2.Checked = True
+                                                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportRefusesAMissingOrNonCsvFile()
+        Dim text = Path.Combine(Path.GetTempPath(), "list" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(text, "A;1")
+        WithView("ROSSI;1", Sub(view)
+                                Answer(Of frmExcel)(Sub(f)
+                                                        f.TxtBoxFileName.Text = "/nowhere/list.csv"
+                                                        f.btnOk.PerformClick()
+                                                        f.TxtBoxFileName.Text = text
+                                                        f.btnOk.PerformClick()
+                                                        f.btnAnnulla.PerformClick()
+                                                    End Sub)
+                                view.BtnImportExcel.PerformClick()
+                                Pump(100)
+                                Dim missing = PublicVar.Text138(PublicVar.Language)
+                                Dim notCsv = PublicVar.Text137(PublicVar.Language)
+                                Assert.Equal(New String() {missing, missing, notCsv, notCsv}, Messages.ToArray())
+                                Assert.Equal(New String() {"ROSSI"}, Column("Utente"))
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportReadsEveryChosenField()
+        Dim csv = Path.Combine(Path.GetTempPath(), "import" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllText(csv, "1,NERI,2,00123,12" & vbCrLf & "2,GIALLI,1,00456,34" & vbCrLf)
+        WithView("ROSSI;1;;5;1", Sub(view)
+                                     Answer(Of frmExcel)(Sub(f)
+                                                             f.TxtBoxFileName.Text = csv
+                                                             f.rbVirgola.Checked = True
+                                                             f.CBScartaPrimaRiga.Checked = False
+                                                             f.CbColCodDiretto.SelectedIndex = 1
+                                                             f.CbColCampoNome.SelectedIndex = 2
+                                                             f.CbColKeyBridetia.SelectedIndex = 3
+                                                             f.CbColCodIndiretto.SelectedIndex = 4
+                                                             f.CbColCodPlot.SelectedIndex = 5
+                                                             f.btnOk.PerformClick()
+                                                         End Sub)
+                                     view.BtnImportExcel.PerformClick()
+                                     Pump(100)
+                                     Assert.Equal(New String() {"NERI", "GIALLI"}, Column("Utente"))
+                                     Assert.Equal(New String() {"1", "2"}, Column("Codice"))
+                                     Assert.Equal(New String() {"2", "1"}, Column("BridetiaKey"))
+                                     Assert.Equal(New String() {"00123", "00456"}, Column("CodiceInd"))
+                                     Assert.Equal(New String() {"12", "34"}, Column("Plot"))
+                                 End Sub, Sub(f)
+                                              f.RadioSbTop.Checked = True
+                                              f.RdBtnSbImmotecInd.Checked = True
+                                          End Sub)
+    End Sub
+
+    ''' <summary>The password cell lets through hex digits on Art. 3360 and decimal digits on Art. 3451.</summary>
+    <Theory>
+    <InlineData(5, "1AG", "1A")>
+    <InlineData(6, "12A", "12")>
+    Public Sub PasswordCellFiltersItsKeys(ByVal article As Integer, ByVal typed As String, ByVal kept As String)
+        WithView("ROSSI;1", Sub(view)
+                                view.TabControl1.SelectedTab = view.TabPassword
+                                Pump(100)
+                                Dim box = PublicVar.CampoPwdGridTextBox
+                                box.Text = ""
+                                Assert.Equal(1, Type(box, typed))
+                                Assert.Equal(kept, box.Text)
+                                Assert.Equal(PublicVar.Text135(PublicVar.Language), Messages.Single())
+                            End Sub, Sub(f) f.ComboBoxSimple.SelectedIndex = article)
+    End Sub
+
+    <Fact>
+    Public Sub PasswordListIsVerifiedSavedAndImported()
+        Dim saved = Path.Combine(Path.GetTempPath(), "pwd" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim csv = Path.Combine(Path.GetTempPath(), "pwd" & Guid.NewGuid().ToString("N") & ".csv")
+        IO.File.WriteAllText(csv, "CAFE" & vbCrLf & "BEEF" & vbCrLf)
+        WithView("ROSSI;1", Sub(view)
+                                view.TabControl1.SelectedTab = view.TabPassword
+                                Pump(100)
+                                PublicVar.dtPwd.Rows.Add("1A2B")
+                                PublicVar.dtPwd.Rows.Add("ab")
+                                view.BtnVerificaPwd.PerformClick()
+                                Assert.Equal("Password errata", PublicVar.dtPwd.Rows(1).GetColumnError("Codice"))
+                                Assert.Contains(PublicVar.Text127(PublicVar.Language), Messages)
+                                PublicVar.dtPwd.Rows(1)("Codice") = "AB"
+                                Messages.Clear()
+                                view.BtnVerificaPwd.PerformClick()
+                                Assert.Equal(PublicVar.Text136(PublicVar.Language), Messages.Single())
+                                AnswerFile(saved)
+                                ClickToolBar(view.ToolBar1, 1)
+                                Assert.Contains("<Codice>1A2B</Codice>", IO.File.ReadAllText(saved))
+                                Answer(Of frmExcel)(Sub(f)
+                                                        f.TxtBoxFileName.Text = csv
+                                                        f.CBScartaPrimaRiga.Checked = False
+                                                        f.btnOk.PerformClick()
+                                                    End Sub)
+                                view.BtnImportExcelPwd.PerformClick()
+                                Pump(100)
+                                Assert.Equal(New String() {"CAFE", "BEEF"}, PublicVar.dtPwd.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codice"))).ToArray())
+                            End Sub, Sub(f) f.ComboBoxSimple.SelectedIndex = 5)
+    End Sub
+
+    <Fact>
+    Public Sub NameCellBreaksTheFirstLineAndLimitsTheSecond()
+        WithView("ROSSI;1", Sub(view)
+                                Dim box = PublicVar.CampoNomeGridTextBox
+                                box.Text = "ABCDEFGHIJ"
+                                box.SelectionStart = box.Text.Length
+                                GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {New KeyEventArgs(Keys.K)})
+                                Assert.Equal("ABCDEFGHIJ" & vbCrLf, box.Text)
+                                box.SelectionStart = box.Text.Length
+                                Assert.Equal(1, Type(box, "KLMNOPQRS"))
+                                Assert.Equal("ABCDEFGHIJ" & vbCrLf & "KLMNOPQR", box.Text)
+                                Assert.Equal(PublicVar.Text125(PublicVar.Language), Messages.Single())
+                            End Sub)
+    End Sub
+
+    ''' <summary>The message boxes of the Avanzate tab keep to their lines and line lengths.</summary>
+    <Fact>
+    Public Sub MessagesKeepToTheirLineLimits()
+        WithView("ROSSI;1", Sub(view)
+                                view.TabControl1.SelectedTab = view.TabAvanzate
+                                view.CBEnWelcomeMess.Checked = True
+                                Assert.True(view.PanelWelcomeMess.Visible)
+                                Assert.Equal(0, Type(view.TbWelcMsg, "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789ABCD"))
+                                Assert.Equal(New String() {"ABCDEFGHIJ", "KLMNOPQRST", "UVWXYZ0123", "456789ABCD"}, view.TbWelcMsg.Lines)
+                                Assert.Equal(1, Type(view.TbWelcMsg, vbCr))
+
+                                view.CBEnInsertCodeMess.Checked = True
+                                view.RbCh14InsCodeMess.Checked = True
+                                Assert.Equal(1, Type(view.TbInsCodeMsg, "ABCDEFGHIJKLMNOPQRSTU"))
+                                Assert.Equal(New String() {"ABCDEFGHIJ", "KLMNOPQRST"}, view.TbInsCodeMsg.Lines)
+
+                                view.CBEnScrollNamesMess.Checked = True
+                                view.RbCh8ScrollNamesMess.Checked = True
+                                Assert.Equal(1, Type(view.TbScrollNamesMsg, "ABCDEFGHIJKLMNOPQRSTUVWXY"))
+                                Assert.Equal(New String() {"ABCDEFGHIJKL", "MNOPQRSTUVWX"}, view.TbScrollNamesMsg.Lines)
+
+                                view.CBEnFindNamesMess.Checked = True
+                                view.RbCh14FindNamesMess.Checked = True
+                                Assert.Equal(1, Type(view.TbFindNamesMsg, "ABCDEFGHIJKLMNO"))
+                                Assert.Equal(New String() {"ABCDEFG", "HIJKLMN"}, view.TbFindNamesMsg.Lines)
+                                Assert.Equal(4, Messages.Count)
+                                Assert.All(Messages, Sub(m) Assert.Equal(PublicVar.Text125(PublicVar.Language), m))
+                            End Sub, Sub(f) f.ComboBoxSimple.SelectedIndex = 5)
+    End Sub
+
+End Class
