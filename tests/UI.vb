@@ -12,8 +12,8 @@ Public Module UI
     Private uiThread As Thread
     Private WithEvents ticker As System.Windows.Forms.Timer
     Private ReadOnly handled As New HashSet(Of Form)
-    ' Every form the tests met stays referenced: under Mono the finalizer of an unreachable
-    ' dialog lays out its owner, whose fonts may already be finalized, and that kills the run.
+    ' Every form the tests met stays referenced and is not finalized: under Mono the finalizer of
+    ' a dialog lays out its owner, whose fonts may already be finalized, and that kills the run.
     Private ReadOnly kept As New List(Of Form)
     Private ReadOnly answers As New List(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
 
@@ -157,7 +157,10 @@ Public Module UI
         Dim forms As New List(Of Form)
         For Each f As Form In Application.OpenForms
             forms.Add(f)
-            If Not kept.Contains(f) Then kept.Add(f)
+            If Not kept.Contains(f) Then
+                kept.Add(f)
+                GC.SuppressFinalize(f)
+            End If
         Next
         handled.RemoveWhere(Function(f) Not f.Visible)
         For Each f In forms
