@@ -387,6 +387,11 @@ Partial Public Class frmDataView
     End Sub
 
     Private Sub frmDataView_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' Application.Exit raises this event once more while it closes the forms; that close goes
+        ' through, or each Exit would start the next one.
+        Static exiting As Boolean
+        If exiting Then Exit Sub
+        exiting = True
         Dim frmReq As New frmReqToSave
 
         ' Names are asked about first, then passwords. GestNames and GestPasswords are switched
@@ -423,6 +428,7 @@ Partial Public Class frmDataView
         ' Always cancelled, so this form never closes by itself; the only way out is
         ' Application.Exit after every pending save prompt has set ExitFlag.
         e.Cancel = True
+        exiting = False
     End Sub
 
     'Verifica se devo aggiornare il form per variazioni di modello

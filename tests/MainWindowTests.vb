@@ -78,6 +78,9 @@ Public Class MainWindowTests
     <Fact>
     Public Sub DeleteAllEmptiesTheList()
         WithList(Sub(view)
+                     Answer(Of frmClrAllInfo)(Sub(f) f.btnAnnulla.PerformClick())
+                     ClickToolBar(view.ToolBar1, 3)
+                     Assert.Equal(3, Names().Length)
                      Answer(Of frmClrAllInfo)(Sub(f)
                                                   Assert.Equal(PublicVar.Text44(PublicVar.Language), f.LblMsg.Text)
                                                   f.btnOk.PerformClick()

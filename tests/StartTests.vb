@@ -84,4 +84,62 @@ Public Class StartTests
             End Sub)
     End Sub
 
+    ''' <summary>An explicit language, and Auto following the system's language.</summary>
+    <Theory>
+    <InlineData(3, "en-US", 2)>
+    <InlineData(0, "de-DE", 3)>
+    <InlineData(0, "nb-NO", 10)>
+    Public Sub LanguageChoiceTranslatesTheScreens(ByVal choice As Integer, ByVal culture As String, ByVal language As Integer)
+        Run(Sub()
+                Reset()
+                Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo(culture)
+                Dim setForm As New frmSet()
+                Try
+                    setForm.Show()
+                    Pump()
+                    setForm.CboBox1.SelectedIndex = If(choice = 0, 1, 0)
+                    setForm.CboBox1.SelectedIndex = choice
+                    Assert.Equal(language, PublicVar.Language)
+                    Assert.Equal(PublicVar.Text15(language), setForm.BtnAHEAD.Text)
+                    Assert.Equal(PublicVar.Text16(language), setForm.Text)
+                Finally
+                    Threading.Thread.CurrentThread.CurrentUICulture = New Globalization.CultureInfo("en-US")
+                    setForm.CboBox1.SelectedIndex = 2
+                    CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
+    ''' <summary>The system, calling mode and article chosen on frmSet, as the main window takes them.</summary>
+    <Theory>
+    <InlineData("top", 1, 4, 2, 1, 5, 3500, 20)>
+    <InlineData("simplebus", 3, 1, 1, 3, 5, 3500, 20)>
+    <InlineData("simplebus", 6, 2, 1, 6, 6, 4000, 18)>
+    <InlineData("comelbus", 1, 2, 0, 1, 2, 1500, 16)>
+    Public Sub ChoicesOfFrmSetReachTheMainWindow(ByVal system As String, ByVal mode As Integer, ByVal article As Integer, ByVal sysType As Integer, ByVal sysMode As Integer, ByVal articolo As Integer, ByVal names As Integer, ByVal length As Integer)
+        Run(Sub()
+                Reset()
+                Dim view = StartWith(WriteList("ROSSI;1"), Sub(f)
+                                                               Dim combo As ComboBox
+                                                               If system = "comelbus" Then
+                                                                   f.RdBtn0.Checked = True
+                                                                   f.RadioButton2.Checked = True
+                                                                   combo = f.ComboBoxComel
+                                                               Else
+                                                                   If system = "top" Then f.RadioSbTop.Checked = True
+                                                                   Dim radios = New RadioButton() {f.RdBtnSbStandard, f.RdBtnSbIndNome, f.RdBtnSbInd, f.RdBtnSbCodIndAlfaNumNome, f.RdBtnSbCodIndAlfaNum, f.RdBtnSbImmotecInd, f.RdBtnSbStandardImmotec}
+                                                                   radios(mode).Checked = True
+                                                                   combo = New ComboBox() {f.ComboBoxSimple, f.ComboBoxSimple, f.ComboBoxCodAlfanum, f.ComboBoxSbImmotec}(If(system = "top" AndAlso mode < 3, 0, If(mode < 3, 1, If(mode < 5, 2, 3))))
+                                                                   If system = "top" AndAlso mode < 3 Then combo = f.ComboBoxSbTop
+                                                               End If
+                                                               combo.SelectedIndex = article
+                                                           End Sub)
+                Try
+                    Assert.Equal(New Integer() {sysType, sysMode, articolo, names, length}, New Integer() {PublicVar.SysType, PublicVar.SysMode, PublicVar.Articolo, PublicVar.MaxNOMI, PublicVar.MaxCaratteri})
+                Finally
+                    CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
 End Class
