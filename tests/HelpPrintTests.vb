@@ -5,7 +5,7 @@ Public Class HelpPrintTests
 
     <Fact>
     Public Sub HelpHandsHelpHtmToTheViewer()
-        Dim record = Path.Combine(Path.GetTempPath(), "viewer" & Guid.NewGuid().ToString("N"))
+        Dim record = TempFile("viewer")
         Dim viewer = record & ".sh"
         File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "echo ""$1"" >> " & record & vbLf)
         Diagnostics.Process.Start("chmod", "+x " & viewer).WaitForExit()

@@ -70,7 +70,7 @@ Public Class LayoutTests
 
     <Fact>
     Public Sub FolderTreeExpandsToTheListFilesOfAFolder()
-        Dim folder = Path.Combine(Path.GetTempPath(), "tree" & Guid.NewGuid().ToString("N"))
+        Dim folder = TempFile("tree")
         Directory.CreateDirectory(folder)
         File.WriteAllText(Path.Combine(folder, "a.xml"), "<DSTypedNames />")
         File.WriteAllText(Path.Combine(folder, "b.txt"), "")

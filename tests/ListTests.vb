@@ -6,7 +6,7 @@ Imports System.Reflection
 ''' </summary>
 Public Class ListTests
 
-    Private Shared Sub WithView(ByVal rows As String, ByVal body As Action(Of frmDataView), Optional ByVal choose As Action(Of frmSet) = Nothing)
+    Friend Shared Sub WithView(ByVal rows As String, ByVal body As Action(Of frmDataView), Optional ByVal choose As Action(Of frmSet) = Nothing)
         Run(Sub()
                 Reset()
                 Dim view = StartTests.StartWith(StartTests.WriteList(rows.Split("|"c)), choose)
@@ -18,7 +18,7 @@ Public Class ListTests
             End Sub)
     End Sub
 
-    Private Shared Function Column(ByVal name As String) As String()
+    Friend Shared Function Column(ByVal name As String) As String()
         Return PublicVar.dtName.Rows.Cast(Of DataRow)().Where(Function(r) r.RowState <> DataRowState.Deleted).Select(Function(r) If(IsDBNull(r(name)), "", CStr(r(name)))).ToArray()
     End Function
 
@@ -129,7 +129,7 @@ Public Class ListTests
 
     <Fact>
     Public Sub SaveWritesTheFileAndSaveAsAnother()
-        Dim other = Path.Combine(Path.GetTempPath(), "saved" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim other = TempFile("saved", ".xml")
         WithView("ROSSI;1", Sub(view)
                                 Dim file = PublicVar.XMLPath
                                 PublicVar.dtName.Rows(0)("Utente") = "NERI"
@@ -197,7 +197,7 @@ Public Class ListTests
 
     <Fact>
     Public Sub ImportRefusesAMissingOrNonCsvFile()
-        Dim text = Path.Combine(Path.GetTempPath(), "list" & Guid.NewGuid().ToString("N") & ".txt")
+        Dim text = TempFile("list", ".txt")
         IO.File.WriteAllText(text, "A;1")
         WithView("ROSSI;1", Sub(view)
                                 Answer(Of frmExcel)(Sub(f)
@@ -218,7 +218,7 @@ Public Class ListTests
 
     <Fact>
     Public Sub ImportReadsEveryChosenField()
-        Dim csv = Path.Combine(Path.GetTempPath(), "import" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim csv = TempFile("import", ".csv")
         IO.File.WriteAllText(csv, "1,NERI,2,00123,12" & vbCrLf & "2,GIALLI,1,00456,34" & vbCrLf)
         WithView("ROSSI;1;;5;1", Sub(view)
                                      Answer(Of frmExcel)(Sub(f)
@@ -263,8 +263,8 @@ Public Class ListTests
 
     <Fact>
     Public Sub PasswordListIsVerifiedSavedAndImported()
-        Dim saved = Path.Combine(Path.GetTempPath(), "pwd" & Guid.NewGuid().ToString("N") & ".xml")
-        Dim csv = Path.Combine(Path.GetTempPath(), "pwd" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim saved = TempFile("pwd", ".xml")
+        Dim csv = TempFile("pwd", ".csv")
         IO.File.WriteAllText(csv, "CAFE" & vbCrLf & "BEEF" & vbCrLf)
         WithView("ROSSI;1", Sub(view)
                                 view.TabControl1.SelectedTab = view.TabPassword

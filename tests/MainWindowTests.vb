@@ -4,19 +4,11 @@
 Public Class MainWindowTests
 
     Private Shared Sub WithList(ByVal body As Action(Of frmDataView))
-        Run(Sub()
-                Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1", "BIANCHI;2", "VERDI;3"))
-                Try
-                    body(view)
-                Finally
-                    StartTests.CloseAll()
-                End Try
-            End Sub)
+        ListTests.WithView("ROSSI;1|BIANCHI;2|VERDI;3", body)
     End Sub
 
     Private Shared Function Names() As String()
-        Return PublicVar.dtName.Rows.Cast(Of DataRow).Where(Function(r) r.RowState <> DataRowState.Deleted).Select(Function(r) CStr(r("Utente"))).ToArray()
+        Return ListTests.Column("Utente")
     End Function
 
     <Fact>
@@ -107,7 +99,7 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub ImportCsvReadsTheChosenColumnsAndWritesTheXml()
-        Dim csv = Path.Combine(Path.GetTempPath(), "import" & Guid.NewGuid().ToString("N") & ".csv")
+        Dim csv = TempFile("import", ".csv")
         File.WriteAllText(csv, "Name;Code" & vbCrLf & "NERI;7" & vbCrLf & "GIALLI;8" & vbCrLf)
         WithList(Sub(view)
                      Answer(Of frmExcel)(Sub(f)

@@ -8,7 +8,7 @@ Public Class SerialTests
 
     ''' <summary>Runs body with a stand-in module of the given system and mode, then stops it.</summary>
     Private Shared Sub WithModule(ByVal system As String, ByVal mode As Integer, ByVal body As Action(Of DirectoryModule), Optional ByVal width As Integer = 18, Optional ByVal address As Integer = 0)
-        Dim device As New DirectoryModule(Port, system, mode, address, Path.Combine(Path.GetTempPath(), "module" & Guid.NewGuid().ToString("N") & ".txt")) With {.Width = width}
+        Dim device As New DirectoryModule(Port, system, mode, address, TempFile("module", ".txt")) With {.Width = width}
         device.Start()
         Try
             body(device)

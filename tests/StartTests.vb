@@ -12,7 +12,7 @@ Public Class StartTests
     ''' or missing field is left out.
     ''' </summary>
     Public Shared Function WriteList(ByVal ParamArray rows() As String) As String
-        Dim file = Path.Combine(Path.GetTempPath(), "list" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim file = TempFile("list", ".xml")
         Dim xml As New Text.StringBuilder("<DSTypedNames>")
         For Each row In rows
             xml.Append("<Name>")

@@ -86,6 +86,9 @@ Public Module UI
     Public Sub AnswerFile(ByVal file As String)
         answers.Add(Tuple.Create(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) f.GetType().FullName.StartsWith("System.Windows.Forms.CommonDialog"),
             Sub(f)
+                ' Mono's dialog lists its folder on a worker thread, which fails if the dialog is
+                ' gone before the listing comes back.
+                Pump(700)
                 f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                 f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
             End Sub))
@@ -110,6 +113,16 @@ Public Module UI
         Next
         Pump(50)
         Return refused
+    End Function
+
+    ''' <summary>
+    ''' A new file name in this run's own folder: the file dialogs list the folder of their last
+    ''' file, and a temporary folder that many runs fill makes Mono's list view too big to draw.
+    ''' </summary>
+    Public Function TempFile(ByVal prefix As String, Optional ByVal extension As String = "") As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "1249-tests-" & Diagnostics.Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(folder)
+        Return Path.Combine(folder, prefix & Guid.NewGuid().ToString("N") & extension)
     End Function
 
     ''' <summary>Processes the UI thread's events for the given time.</summary>
