@@ -978,7 +978,7 @@ Public Class frmDwld
         Catch ex As Exception
             MsgBox(Text39(Language), MsgBoxStyle.Information, System.Windows.Forms.Application.ProductName)
             CommPort.Close()
-            Me.Hide()
+            Me.DialogResult = Windows.Forms.DialogResult.Abort
         End Try
     End Sub
 
@@ -987,7 +987,7 @@ Public Class frmDwld
         If CommPort.IsOpen Then
             EndTX = True
         Else
-            Me.Hide()
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End If
     End Sub
 

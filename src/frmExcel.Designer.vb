@@ -85,7 +85,7 @@ Partial Class frmExcel
         '
         Me.BtnBrowse.Location = New System.Drawing.Point(344, 32)
         Me.BtnBrowse.Name = "BtnBrowse"
-        Me.BtnBrowse.Size = New System.Drawing.Size(80, 20)
+        Me.BtnBrowse.Size = New System.Drawing.Size(80, 22)
         Me.BtnBrowse.TabIndex = 2
         Me.BtnBrowse.Text = "BtnBrowse"
         '

@@ -88,7 +88,7 @@ Public Class frmReqToSave
                 ExitFlag = True
             End If
         End If
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.Yes
     End Sub
 
     Private Sub btnNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNo.Click
@@ -100,12 +100,12 @@ Public Class frmReqToSave
             dsPwd.AcceptChanges()
         End If
         ExitFlag = True
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.No
     End Sub
 
     Private Sub btnAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnulla.Click
         ExitFlag = False
-        Me.Hide()
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
     ''' <summary>

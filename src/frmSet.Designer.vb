@@ -161,7 +161,7 @@ Partial Public Class frmSet
         Me.Label1.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Label1.Location = New System.Drawing.Point(240, 112)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(384, 16)
+        Me.Label1.Size = New System.Drawing.Size(384, 17)
         Me.Label1.TabIndex = 99
         '
         'GroupBox1
@@ -296,7 +296,7 @@ Partial Public Class frmSet
         Me.Label3.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Label3.Location = New System.Drawing.Point(240, 56)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(264, 16)
+        Me.Label3.Size = New System.Drawing.Size(264, 17)
         Me.Label3.TabIndex = 99
         '
         'GrpBox2
@@ -318,7 +318,7 @@ Partial Public Class frmSet
         Me.Label2.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Label2.Location = New System.Drawing.Point(240, 376)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(440, 16)
+        Me.Label2.Size = New System.Drawing.Size(440, 17)
         Me.Label2.TabIndex = 99
         '
         'Label4
@@ -327,7 +327,7 @@ Partial Public Class frmSet
         Me.Label4.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Label4.Location = New System.Drawing.Point(240, 24)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(408, 16)
+        Me.Label4.Size = New System.Drawing.Size(408, 17)
         Me.Label4.TabIndex = 99
         '
         'CboBox1
@@ -392,7 +392,7 @@ Partial Public Class frmSet
         Me.Label5.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Label5.Location = New System.Drawing.Point(240, 248)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(176, 16)
+        Me.Label5.Size = New System.Drawing.Size(176, 17)
         Me.Label5.TabIndex = 99
         '
         'Label6

@@ -55,7 +55,7 @@ Partial Class frmUpl
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label1.Location = New System.Drawing.Point(8, 32)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(304, 16)
+        Me.Label1.Size = New System.Drawing.Size(304, 17)
         Me.Label1.TabIndex = 3
         Me.Label1.Text = "Testo....."
         '

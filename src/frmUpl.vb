@@ -25,7 +25,7 @@ Public Class frmUpl
                   btnAnnulla.Enabled = True
                   Label1.Text = Text37(Language)
                   MsgBox(Text37(Language), MsgBoxStyle.Information, Application.ProductName)
-                  Me.Hide()
+                  Me.DialogResult = Windows.Forms.DialogResult.OK
 
                   XMLPath = "NotAValidPath"
                   UpldSuccTerm = True
@@ -38,7 +38,7 @@ Public Class frmUpl
                   btnAnnulla.Enabled = True
                   Label1.Text = Text37(Language)
                   MsgBox(Text37(Language), MsgBoxStyle.Information, Application.ProductName)
-                  Me.Hide()
+                  Me.DialogResult = Windows.Forms.DialogResult.OK
 
                   XMLPwdPath = "NotAValidPath"
                   UpldSuccTerm = True
@@ -1157,7 +1157,7 @@ endloop1:
    End Sub
 
    Private Sub btnAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnulla.Click
-      Me.Hide()
+      Me.DialogResult = Windows.Forms.DialogResult.Cancel
    End Sub
 
    Public Sub CommPort_TxCompleted(ByVal COMPort As Rs232) Handles CommPort.TxCompleted

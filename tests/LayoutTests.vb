@@ -41,6 +41,40 @@ Public Class LayoutTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Mono draws no line of a Label or Button whose text area is not taller than its font's line
+    ''' (Font.Height); a Button's text area is 8 px lower than the button.
+    ''' </summary>
+    Private Shared Sub CheckTextHeights(ByVal parent As Control, ByVal faults As List(Of String))
+        For Each c As Control In parent.Controls
+            Dim area = If(TypeOf c Is Button, c.ClientSize.Height - 8, c.ClientSize.Height)
+            If (TypeOf c Is Label OrElse TypeOf c Is Button) AndAlso area <= c.Font.Height Then faults.Add(parent.FindForm().Name & "." & c.Name)
+            CheckTextHeights(c, faults)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EveryTextIsTallEnoughToBeDrawnAndAvanzateShowsOnlyDownload()
+        Run(Sub()
+                Reset()
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"))
+                Try
+                    Dim faults As New List(Of String)
+                    For Each f In New Form() {New frmSet(), view, New frmConfig(), New frmFind(), New frmClearInfo(), New frmClrAllInfo(), New frmReqToSave(), New frmExcel(";"), New frmDwld(), New frmUpl(), New frmAbout()}
+                        f.Show()
+                        Pump(100)
+                        CheckTextHeights(f, faults)
+                    Next
+                    Assert.Empty(faults)
+                    view.TabControl1.SelectedTab = view.TabAvanzate
+                    Pump(100)
+                    Assert.Equal(New String() {"BtnDownloadAdv"}, view.TabAvanzate.Controls.OfType(Of Button)().Where(Function(b) b.Visible).Select(Function(b) b.Name).ToArray())
+                Finally
+                    StartTests.CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub ToolBarButtonsAreClickedWhereTheyAreDrawn()
         Run(Sub()

@@ -154,6 +154,49 @@ Public Class SerialTests
                                    End Sub)
     End Sub
 
+    ''' <summary>Under Mono a dialog shown with ShowDialog(owner) and ended by Hide leaves its owner disabled.</summary>
+    <Fact>
+    Public Sub DialogsGiveTheMainWindowBack()
+        Dim other = StartTests.WriteList("NERI;4")
+        WithModule("simplebus", 0, Sub(device)
+                                       Run(Sub()
+                                               Reset()
+                                               Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1", "BIANCHI;2"))
+                                               Try
+                                                   Dim find = Sub(name As String)
+                                                                  Answer(Of frmFind)(Sub(f)
+                                                                                         f.TxtBox1.Text = name
+                                                                                         f.BtnTrova.PerformClick()
+                                                                                     End Sub)
+                                                                  ClickToolBar(view.ToolBar1, 2)
+                                                              End Sub
+                                                   find("BIANCHI")
+                                                   Assert.True(view.Enabled, "after Find")
+                                                   Answer(Of frmDwld)(Sub(f)
+                                                                          f.btnDwld.PerformClick()
+                                                                          f.btnAnnulla.PerformClick()
+                                                                      End Sub)
+                                                   view.BtnDownload.PerformClick()
+                                                   Pump(100)
+                                                   Assert.True(view.Enabled, "after Download")
+                                                   Answer(Of frmUpl)(Sub(f) f.btnUpl.PerformClick())
+                                                   view.BtnUpload.PerformClick()
+                                                   Pump(100)
+                                                   Assert.True(view.Enabled, "after Upload")
+                                                   Answer(Of frmReqToSave)(Sub(f) f.btnNo.PerformClick())
+                                                   AnswerFile(other)
+                                                   ClickToolBar(view.ToolBar1, 0)
+                                                   Assert.True(view.Enabled, "after the save prompt")
+                                                   find("NERI")
+                                                   Assert.Equal(0, PublicVar.SelRecord)
+                                                   Assert.Equal(New String() {PublicVar.Text41(PublicVar.Language), PublicVar.Text37(PublicVar.Language)}, Messages.ToArray())
+                                               Finally
+                                                   StartTests.CloseAll()
+                                               End Try
+                                           End Sub)
+                                   End Sub)
+    End Sub
+
     ''' <summary>Starts the program with article (SB Standard), goes to tab and runs body there.</summary>
     Private Shared Sub OnTab(ByVal article As Integer, ByVal tab As Func(Of frmDataView, TabPage), ByVal body As Action(Of frmDataView), Optional ByVal choose As Action(Of frmSet) = Nothing)
         Run(Sub()
