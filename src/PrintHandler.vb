@@ -28,8 +28,20 @@ Public Class PrintHandler
         mDocument.DocumentName = ReportTitle
         Using dlg As New PrintPreviewDialog()
             dlg.Document = mDocument
+            ' Mono's dialog has a ToolBar whose print button (Tag 0) does not print; the .NET
+            ' Framework's has a ToolStrip that prints by itself.
+            For Each c As Control In dlg.Controls
+                If TypeOf c Is ToolBar Then AddHandler DirectCast(c, ToolBar).ButtonClick, AddressOf PreviewToolBar_ButtonClick
+            Next
             dlg.ShowDialog()
         End Using
+    End Sub
+
+    Private Sub PreviewToolBar_ButtonClick(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If Not Equals(e.Button.Tag, 0) Then Exit Sub
+        ' The preview left its PreviewPrintController on the document.
+        mDocument.PrintController = New StandardPrintController()
+        mDocument.Print()
     End Sub
 
     Private Sub mDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles mDocument.BeginPrint

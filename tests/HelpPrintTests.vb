@@ -30,22 +30,20 @@ Public Class HelpPrintTests
         Assert.Contains("<h2>The main window</h2>", File.ReadAllText(pages(0)))
     End Sub
 
-    <Fact>
-    Public Sub PrintPreviewsTheListAndPrintsIt()
+    ''' <summary>
+    ''' Starts the program with choose, runs body, prints from the toolbar and presses the print
+    ''' button of the preview as a user does; returns the text of the PDF that cups-pdf writes.
+    ''' </summary>
+    Private Shared Function PrintFromPreview(ByVal choose As Action(Of frmSet), ByVal body As Action(Of frmDataView)) As String
         Dim output = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Dim before = If(Directory.Exists(output), Directory.GetFiles(output, "*.pdf").Length, 0)
-        Dim pages As Integer = 0
         Run(Sub()
                 Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1", "BIANCHI;2", "VERDI;3"))
+                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1", "BIANCHI;2", "VERDI;3"), choose)
                 Try
+                    body(view)
                     Answer(Of PrintPreviewDialog)(Sub(d)
-                                                      Dim preview As New Drawing.Printing.PreviewPrintController()
-                                                      d.Document.PrintController = preview
-                                                      d.Document.Print()
-                                                      pages = preview.GetPreviewPageInfo().Length
-                                                      d.Document.PrintController = New Drawing.Printing.StandardPrintController()
-                                                      d.Document.Print()
+                                                      ClickToolBar(d.Controls.OfType(Of ToolBar)().Single(), 0)
                                                       d.Close()
                                                   End Sub)
                     ClickToolBar(view.ToolBar1, 6)
@@ -54,17 +52,33 @@ Public Class HelpPrintTests
                     StartTests.CloseAll()
                 End Try
             End Sub)
-        Assert.Equal(1, pages)
         Dim watch = Diagnostics.Stopwatch.StartNew()
         While (Not Directory.Exists(output) OrElse Directory.GetFiles(output, "*.pdf").Length = before) AndAlso watch.ElapsedMilliseconds < 30000
             Threading.Thread.Sleep(200)
         End While
         Dim pdf = Directory.GetFiles(output, "*.pdf").OrderBy(Function(f) File.GetLastWriteTimeUtc(f)).Last()
         Dim info As New Diagnostics.ProcessStartInfo("pdftotext", "'" & pdf & "' -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-        Dim text = Diagnostics.Process.Start(info).StandardOutput.ReadToEnd()
+        Return Diagnostics.Process.Start(info).StandardOutput.ReadToEnd()
+    End Function
+
+    <Fact>
+    Public Sub PrintButtonOfThePreviewPrintsTheNamesAndThePasswords()
+        Dim text = PrintFromPreview(Nothing, Sub(view)
+                                             End Sub)
         For Each word In {"User name", "Code", "ROSSI", "BIANCHI", "VERDI"}
             Assert.Contains(word, text)
         Next
+        text = PrintFromPreview(Sub(f) f.ComboBoxSimple.SelectedIndex = 5,
+                                Sub(view)
+                                    view.TabControl1.SelectedTab = view.TabPassword
+                                    Pump(100)
+                                    PublicVar.dtPwd.Rows.Add("1A2B")
+                                    PublicVar.dtPwd.Rows.Add("3C4D")
+                                End Sub)
+        For Each word In {"Code", "1A2B", "3C4D"}
+            Assert.Contains(word, text)
+        Next
+        Assert.DoesNotContain("ROSSI", text)
     End Sub
 
 End Class
