@@ -14,9 +14,9 @@ Public Class csvHelper
     Function GetDataTabletFromCSVFile(ByVal csv_file_path As String, ByVal SkipFirstLine As Boolean, ByVal Separator As String) As DataTable
         Dim csvData As New DataTable
         Try
-            ' The check is case-sensitive, so any other extension returns an empty table with no
-            ' message.
-            If csv_file_path.EndsWith(".csv") Then
+            ' Any other extension returns an empty table with no message. The case is ignored, as
+            ' frmExcel ignores it.
+            If csv_file_path.ToLower.EndsWith(".csv") Then
                 Using csvReader As New TextFieldParser(csv_file_path)
                     csvReader.SetDelimiters(New [String]() {Separator})
                     csvReader.HasFieldsEnclosedInQuotes = True

@@ -193,8 +193,9 @@ Public Class frmConfig
             PublicVar.UplMode = 0
         End If
         PublicVar.MultiDownload = CheckBoxMultiDown.Checked
-        ' The ID is stored even when MultiDownload is off. Value is a Decimal from 0 to 255.
-        PublicVar.Ind232 = NumericUpDown1.Value
+        ' The ID is stored even when MultiDownload is off. It is read from the text: under Mono
+        ' typed digits reach Value only on Return.
+        PublicVar.Ind232 = Math.Max(0, Math.Min(255, Val(NumericUpDown1.Text)))
         ' The settings are written straight to PublicVar. No DialogResult is set here.
         Me.Close()
     End Sub

@@ -31,6 +31,8 @@ Partial Public Class frmDataView
     Public Sub ConfigParam()
         Dim frmdlg As New frmConfig
         frmdlg.ShowDialog(Me)
+        ' The article's limits are worked out in Activated, which Mono raises only after this.
+        frmDataView_Activated(Me, EventArgs.Empty)
         'set e formatta le griglie di dati a seconda della configurazione selezionata
         FormatGridTableStyle()
         SetColumnProperty(False)
@@ -656,25 +658,26 @@ Partial Public Class frmDataView
             ' Crea le stringhe dei messaggi per ogni possibile utilizzo
             If CBEnWelcomeMess.Checked Then
                 ' An unchecked box clears its string, so text left in that box is not sent.
-                WelcomeMsgStr = TbWelcMsg.Text
+                ' Lines go on joined by CR LF: Mono's TextBox keeps a typed Return as LF.
+                WelcomeMsgStr = String.Join(vbCrLf, TbWelcMsg.Lines)
             Else
                 WelcomeMsgStr = ""
             End If
 
             If CBEnInsertCodeMess.Checked Then
-                InsertCodeMsgStr = TbInsCodeMsg.Text
+                InsertCodeMsgStr = String.Join(vbCrLf, TbInsCodeMsg.Lines)
             Else
                 InsertCodeMsgStr = ""
             End If
 
             If CBEnScrollNamesMess.Checked Then
-                ScrollNamesMsgStr = TbScrollNamesMsg.Text
+                ScrollNamesMsgStr = String.Join(vbCrLf, TbScrollNamesMsg.Lines)
             Else
                 ScrollNamesMsgStr = ""
             End If
 
             If CBEnFindNamesMess.Checked Then
-                FindNameMsgStr = TbFindNamesMsg.Text
+                FindNameMsgStr = String.Join(vbCrLf, TbFindNamesMsg.Lines)
             Else
                 FindNameMsgStr = ""
             End If

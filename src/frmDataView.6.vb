@@ -577,13 +577,9 @@ Partial Public Class frmDataView
         End If
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
-        ' Ind232 is updated on every change as well as when focus is lost.
-        Ind232 = NumericUpDown1.Value
-    End Sub
-
-    Private Sub NumericUpDown1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDown1.LostFocus
-        Ind232 = NumericUpDown1.Value
+    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged, NumericUpDown1.TextChanged
+        ' Ind232 follows the box's text: under Mono typed digits reach Value only on Return.
+        Ind232 = Max(0, Min(255, Val(NumericUpDown1.Text)))
     End Sub
 
     '*****************************************

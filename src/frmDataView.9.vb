@@ -287,6 +287,27 @@ Partial Public Class frmDataView
         LblFindNamesMess.Text = Text165(Language)
     End Sub
 
+    ''' <summary>
+    ''' Mono's DataGrid, entered on an empty list, edits its new-row line without adding that row
+    ''' to the list, and the first row typed is lost; moving to the cell through CurrentCell adds
+    ''' it, as every later new row is added.
+    ''' </summary>
+    Private Sub DataGrid_Enter(sender As System.Object, e As System.EventArgs) Handles DataGrid1.Enter, DataGridPwd.Enter
+        Dim grid As DataGrid = DirectCast(sender, DataGrid)
+        If grid.BindingContext(grid.DataSource).Count = 0 Then grid.CurrentCell = New DataGridCell(0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's DataGrid, moving to a cell, commits that cell from its column's editor, which may
+    ''' still hold the text last typed in another row. A hidden editor is marked as not editing, so
+    ''' nothing is committed from it until the user types in it again.
+    ''' </summary>
+    Private Sub DataGrid_CurrentCellChanged(sender As System.Object, e As System.EventArgs) Handles DataGrid1.CurrentCellChanged, DataGridPwd.CurrentCellChanged
+        For Each c As Control In DirectCast(sender, DataGrid).Controls
+            If TypeOf c Is DataGridTextBox AndAlso Not c.Visible Then DirectCast(c, DataGridTextBox).IsInEditOrNavigateMode = True
+        Next
+    End Sub
+
     Private Sub DataGrid1_Leave(sender As System.Object, e As System.EventArgs) Handles DataGrid1.Leave
         ' Recounts the names on leaving the grid so the status bar reflects rows added or deleted
         ' there.

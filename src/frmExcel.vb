@@ -203,10 +203,9 @@ Public Class frmExcel
                 rbVirgola.Checked = True
             Case ";"
                 rbPuntoVirgola.Checked = True
-            ' VB strings have no escape sequences, so "\t" is the two characters backslash and t,
-            ' not a tab. GetSeparatoreFromSelection returns the same string, so the two must stay
-            ' in step.
-            Case "\t"
+            ' GetSeparatoreFromSelection returns the same tab character, so the two must stay in
+            ' step.
+            Case vbTab
                 rbTab.Checked = True
             Case "."
                 rbPunto.Checked = True
@@ -227,7 +226,7 @@ Public Class frmExcel
         Dim RetVal As String = ""
         If rbVirgola.Checked Then RetVal = ","
         If rbPuntoVirgola.Checked Then RetVal = ";"
-        If rbTab.Checked Then RetVal = "\t"
+        If rbTab.Checked Then RetVal = vbTab
         If rbPunto.Checked Then RetVal = "."
         If rbDuePunti.Checked Then RetVal = ":"
         If rbAltro.Checked Then RetVal = txtAltro.Text

@@ -113,8 +113,7 @@ Partial Public Class frmSet
 
     ''' <summary>
     ''' Every handler here writes PublicVar as soon as its control changes, so nothing is collected
-    ''' at this point. Clicking the button first validates the focused control, so an edited
-    ''' NumericUpDown1 value reaches Ind232 before this runs.
+    ''' at this point; NumericUpDown1 writes Ind232 whenever its text changes.
     ''' </summary>
     Private Sub BtnAHEAD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAHEAD.Click
         'show the frmDataView
@@ -324,19 +323,19 @@ Partial Public Class frmSet
         End If
     End Sub
 
-    Private Sub NumericUpDown1_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles NumericUpDown1.Validating
+    Private Sub NumericUpDown1_Validating(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDown1.Validating, NumericUpDown1.TextChanged
         'keep between value range for ind 232 of apparatus devices 
         'under is one product line
         If NumericUpDown1.Value > 255 Then
             ' The designer sets Maximum to 255 and Minimum defaults to 0, so these clamps only act
-            ' if those limits change; they keep CByte from overflowing. Ind232 is written only on
-            ' Validating, when focus leaves the control.
+            ' if those limits change. Ind232 is taken from the text, as it changes: under Mono the
+            ' arrows raise no Validating, and typed digits reach Value only on Return.
             NumericUpDown1.Value = 255
         End If
         If NumericUpDown1.Value < 0 Then
             NumericUpDown1.Value = 0
         End If
-        PublicVar.Ind232 = CByte(NumericUpDown1.Value)
+        PublicVar.Ind232 = CByte(Math.Max(0, Math.Min(255, Val(NumericUpDown1.Text))))
 
     End Sub
 

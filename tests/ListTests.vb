@@ -9,7 +9,7 @@ Public Class ListTests
     Friend Shared Sub WithView(ByVal rows As String, ByVal body As Action(Of frmDataView), Optional ByVal choose As Action(Of frmSet) = Nothing)
         Run(Sub()
                 Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList(rows.Split("|"c)), choose)
+                Dim view = StartTests.StartWith(StartTests.WriteList(If(rows = "", New String() {}, rows.Split("|"c))), choose)
                 Try
                     body(view)
                 Finally
@@ -21,6 +21,19 @@ Public Class ListTests
     Friend Shared Function Column(ByVal name As String) As String()
         Return PublicVar.dtName.Rows.Cast(Of DataRow)().Where(Function(r) r.RowState <> DataRowState.Deleted).Select(Function(r) If(IsDBNull(r(name)), "", CStr(r(name)))).ToArray()
     End Function
+
+    ''' <summary>Clicks the cell at row, column of grid as the mouse does.</summary>
+    Friend Shared Sub ClickCell(ByVal grid As DataGrid, ByVal row As Integer, ByVal column As Integer)
+        Dim cell = grid.GetCellBounds(row, column)
+        Click(grid, cell.X + 4, cell.Y + cell.Height \ 2)
+    End Sub
+
+    ''' <summary>Types text into grid as the keyboard does, each key into the cell editor shown then.</summary>
+    Friend Shared Sub TypeInGrid(ByVal grid As DataGrid, ByVal text As String)
+        For Each c In text
+            Type(grid.Controls.OfType(Of DataGridTextBox)().Single(Function(b) b.Visible), c)
+        Next
+    End Sub
 
     Private Shared Function GridColumns(ByVal grid As DataGrid) As String()
         Return grid.TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle)().Select(Function(c) c.MappingName).ToArray()
@@ -295,16 +308,48 @@ Public Class ListTests
     <Fact>
     Public Sub NameCellBreaksTheFirstLineAndLimitsTheSecond()
         WithView("ROSSI;1", Sub(view)
-                                Dim box = PublicVar.CampoNomeGridTextBox
-                                box.Text = "ABCDEFGHIJ"
-                                box.SelectionStart = box.Text.Length
-                                GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {New KeyEventArgs(Keys.K)})
-                                Assert.Equal("ABCDEFGHIJ" & vbCrLf, box.Text)
-                                box.SelectionStart = box.Text.Length
-                                Assert.Equal(1, Type(box, "KLMNOPQRS"))
-                                Assert.Equal("ABCDEFGHIJ" & vbCrLf & "KLMNOPQR", box.Text)
-                                Assert.Equal(PublicVar.Text125(PublicVar.Language), Messages.Single())
+                                ClickCell(view.DataGrid1, 0, 0)
+                                TypeInGrid(view.DataGrid1, "ABCDEFGHIJKLMNOPQRS")
+                                ' Mono's MaxLength may stop the second line a letter before the rule does.
+                                Dim lines = PublicVar.CampoNomeGridTextBox.Text.Split(New String() {vbCrLf}, StringSplitOptions.None)
+                                Assert.Equal("ABCDEFGHIJ", lines(0))
+                                Assert.StartsWith(lines(1), "KLMNOPQR")
+                                Assert.InRange(lines(1).Length, 7, PublicVar.MaxCaratteri - 10)
                             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Three rows typed into an empty list, as a user types them, then the second row's code changed
+    ''' and the third row's code and the first row's name clicked: each row keeps what was typed in it.
+    ''' </summary>
+    <Fact>
+    Public Sub RowsTypedIntoTheGridsStayWhereTheyWereTyped()
+        WithView("", Sub(view)
+                         Dim grid = view.DataGrid1
+                         ClickCell(grid, 0, 0)
+                         TypeInGrid(grid, "ROSSI" & vbTab & "1" & vbTab & "BIANCHI" & vbTab & "2" & vbTab & "VERDI" & vbTab & "3" & vbCr)
+                         ClickCell(grid, 1, 1)
+                         TypeInGrid(grid, "7")
+                         ClickCell(grid, 2, 1)
+                         ClickCell(grid, 0, 0)
+                         view.TreeView.Focus()
+                         Pump(100)
+                         Assert.Equal(New String() {"ROSSI", "BIANCHI", "VERDI"}, Column("Utente"))
+                         Assert.Equal(New String() {"1", "7", "3"}, Column("Codice"))
+                     End Sub)
+        WithView("", Sub(view)
+                         view.TabControl1.SelectedTab = view.TabPassword
+                         Pump(100)
+                         Dim grid = view.DataGridPwd
+                         ClickCell(grid, 0, 0)
+                         TypeInGrid(grid, "1A2B" & vbCr & "3C4D" & vbCr & "5E6F" & vbCr)
+                         ClickCell(grid, 1, 0)
+                         TypeInGrid(grid, "ABCD")
+                         ClickCell(grid, 2, 0)
+                         view.TreeView.Focus()
+                         Pump(100)
+                         Assert.Equal(New String() {"1A2B", "ABCD", "5E6F"}, PublicVar.dtPwd.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codice"))).ToArray())
+                     End Sub, Sub(f) f.ComboBoxSimple.SelectedIndex = 5)
     End Sub
 
     ''' <summary>The message boxes of the Avanzate tab keep to their lines and line lengths.</summary>

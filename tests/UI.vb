@@ -95,24 +95,39 @@ Public Module UI
     End Sub
 
     ''' <summary>
-    ''' Types text into box as the keyboard does: each character goes through the box's KeyPress
-    ''' handlers and, when they let it pass, lands at the caret. Returns the characters refused.
+    ''' Types text into box as the keyboard does under Mono: each key reaches the box as the messages
+    ''' that an X key press becomes (key down, character, key up), each offered to PreProcessMessage
+    ''' and then to the window procedure, as the message loop does. Returns the characters that a
+    ''' KeyPress handler refused.
     ''' </summary>
-    Public Function Type(ByVal box As TextBoxBase, ByVal text As String) As Integer
+    Public Function Type(ByVal box As Control, ByVal text As String) As Integer
         Dim refused = 0
+        Dim count As KeyPressEventHandler = Sub(s, e) If e.Handled Then refused += 1
+        AddHandler box.KeyPress, count
         For Each c In text
-            Dim args As New KeyPressEventArgs(c)
-            GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {args})
-            If args.Handled Then
-                refused += 1
-            ElseIf c = ControlChars.Cr Then
-                box.SelectedText = vbCrLf
-            Else
-                box.SelectedText = c
-            End If
+            Dim key = If(Char.IsLetterOrDigit(c) OrElse c = " "c OrElse c = ControlChars.Cr OrElse c = ControlChars.Tab, AscW(Char.ToUpperInvariant(c)), 0)
+            ' A key down that PreProcessMessage takes is not translated into a character.
+            If key = 0 OrElse Not Send(box, &H100, key) Then Send(box, &H102, AscW(c))
+            If key <> 0 Then Send(box, &H101, key)
         Next
+        RemoveHandler box.KeyPress, count
         Pump(50)
         Return refused
+    End Function
+
+    ''' <summary>Clicks target at x, y of its client area: the left button's down and up messages.</summary>
+    Public Sub Click(ByVal target As Control, ByVal x As Integer, ByVal y As Integer)
+        Send(target, &H201, 1, (y << 16) Or x)
+        Send(target, &H202, 0, (y << 16) Or x)
+        Pump(50)
+    End Sub
+
+    ''' <summary>Offers the message to PreProcessMessage, then to the window procedure; True when the first took it.</summary>
+    Private Function Send(ByVal target As Control, ByVal msg As Integer, ByVal wParam As Integer, Optional ByVal lParam As Integer = 0) As Boolean
+        Dim m = Message.Create(target.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))
+        If target.PreProcessMessage(m) Then Return True
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {m})
+        Return False
     End Function
 
     ''' <summary>
