@@ -194,7 +194,7 @@ Public Class frmConfig
         End If
         PublicVar.MultiDownload = CheckBoxMultiDown.Checked
         ' The ID is stored even when MultiDownload is off. It is read from the text: under Mono
-        ' typed digits reach Value only on Return.
+        ' typed digits do not always reach Value.
         PublicVar.Ind232 = Math.Max(0, Math.Min(255, Val(NumericUpDown1.Text)))
         ' The settings are written straight to PublicVar. No DialogResult is set here.
         Me.Close()

@@ -578,7 +578,7 @@ Partial Public Class frmDataView
     End Sub
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged, NumericUpDown1.TextChanged
-        ' Ind232 follows the box's text: under Mono typed digits reach Value only on Return.
+        ' Ind232 follows the box's text: under Mono typed digits do not always reach Value.
         Ind232 = Max(0, Min(255, Val(NumericUpDown1.Text)))
     End Sub
 

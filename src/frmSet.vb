@@ -329,7 +329,7 @@ Partial Public Class frmSet
         If NumericUpDown1.Value > 255 Then
             ' The designer sets Maximum to 255 and Minimum defaults to 0, so these clamps only act
             ' if those limits change. Ind232 is taken from the text, as it changes: under Mono the
-            ' arrows raise no Validating, and typed digits reach Value only on Return.
+            ' arrows raise no Validating, and typed digits do not always reach Value.
             NumericUpDown1.Value = 255
         End If
         If NumericUpDown1.Value < 0 Then

@@ -130,6 +130,57 @@ Public Class SerialTests
         PublicVar.MultiDownload = False
     End Sub
 
+    ''' <summary>
+    ''' The multi-download ID set with frmSet's arrows, typed in the main window's box and typed in
+    ''' Configuration, each as the address of the next download, against a module at address 5.
+    ''' </summary>
+    <Fact>
+    Public Sub MultiDownloadIdByArrowsOrTypedIsTheAddressSent()
+        Dim results As New List(Of Boolean)
+        WithModule("simplebus", 0, Sub(device)
+                                       Run(Sub()
+                                               Reset()
+                                               Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"),
+                                                   Sub(f)
+                                                       f.CheckBoxMultiDown.Checked = True
+                                                       Dim spinner = f.NumericUpDown1.Controls.Cast(Of Control)().Single(Function(c) Not TypeOf c Is TextBox)
+                                                       For i = 1 To 5
+                                                           Click(spinner, spinner.Width \ 2, 2)
+                                                       Next
+                                                   End Sub)
+                                               Try
+                                                   Dim typeId = Sub(box As NumericUpDown, id As String)
+                                                                    box.Select(0, box.Text.Length)
+                                                                    Type(box, id)
+                                                                End Sub
+                                                   Dim download = Sub()
+                                                                      Messages.Clear()
+                                                                      Answer(Of frmDwld)(Sub(d)
+                                                                                             d.btnDwld.PerformClick()
+                                                                                             d.btnAnnulla.PerformClick()
+                                                                                         End Sub)
+                                                                      view.BtnDownload.PerformClick()
+                                                                      Pump(100)
+                                                                      results.Add(Messages.Contains(PublicVar.Text41(PublicVar.Language)))
+                                                                  End Sub
+                                                   download()
+                                                   typeId(view.NumericUpDown1, "0")
+                                                   download()
+                                                   Answer(Of frmConfig)(Sub(f)
+                                                                            typeId(f.NumericUpDown1, "5")
+                                                                            f.btnOK.PerformClick()
+                                                                        End Sub)
+                                                   ClickToolBar(view.ToolBar1, 5)
+                                                   download()
+                                               Finally
+                                                   StartTests.CloseAll()
+                                               End Try
+                                           End Sub)
+                                   End Sub, address:=5)
+        PublicVar.MultiDownload = False
+        Assert.Equal(New Boolean() {True, False, True}, results.ToArray())
+    End Sub
+
     <Fact>
     Public Sub ConfigurationOffersTheModulesPort()
         WithModule("simplebus", 0, Sub(device)
@@ -243,10 +294,10 @@ Public Class SerialTests
                                        OnTab(5, Function(v) v.TabAvanzate,
                                              Sub(view)
                                                  view.CBEnWelcomeMess.Checked = True
-                                                 view.TbWelcMsg.Text = "WELCOME" & vbCrLf & "HOME"
+                                                 Type(view.TbWelcMsg, "WELCOME" & vbCr & "HOME")
                                                  view.CBEnInsertCodeMess.Checked = True
                                                  view.RbCh14InsCodeMess.Checked = True
-                                                 view.TbInsCodeMsg.Text = "CODE"
+                                                 Type(view.TbInsCodeMsg, "INSERT" & vbCr & "CODE")
                                                  view.CBEnScrollNamesMess.Checked = True
                                                  view.TbScrollNamesMsg.Text = "NAMES"
                                                  view.CBEnFindNamesMess.Checked = True
@@ -262,7 +313,7 @@ Public Class SerialTests
                                        Dim m = Stored(device).Messages
                                        Assert.Equal(New String() {"J", "L", "M", "P"}, m.Keys.ToArray())
                                        Assert.Equal("WELCOME   HOME".PadRight(40), m("J"))
-                                       Assert.Equal("CODE" & vbNullChar & Space(15), m("L"))
+                                       Assert.Equal("INSERT" & vbNullChar & Space(3) & "CODE" & vbNullChar & Space(5), m("L"))
                                        Assert.Equal("NAMES" & vbNullChar & Space(18), m("M"))
                                        Assert.Equal("FIND" & vbNullChar & Space(9), m("P"))
                                    End Sub)
