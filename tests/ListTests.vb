@@ -318,6 +318,21 @@ Public Class ListTests
                             End Sub)
     End Sub
 
+    ''' <summary>After Configuration switches Art. 3340 - 3342 to Art. 3042, a name is one line of 16 letters.</summary>
+    <Fact>
+    Public Sub ArticleChosenInConfigurationSetsTheNameRules()
+        WithView("ROSSI;1", Sub(view)
+                                Answer(Of frmConfig)(Sub(f)
+                                                         f.ComboBoxSimple.SelectedIndex = 1
+                                                         f.btnOK.PerformClick()
+                                                     End Sub)
+                                ClickToolBar(view.ToolBar1, 5)
+                                ClickCell(view.DataGrid1, 0, 0)
+                                TypeInGrid(view.DataGrid1, "ABCDEFGHIJKLMNOPQRST")
+                                Assert.Equal("ABCDEFGHIJKLMNOP", PublicVar.CampoNomeGridTextBox.Text)
+                            End Sub)
+    End Sub
+
     ''' <summary>
     ''' Three rows typed into an empty list, as a user types them, then the second row's code changed
     ''' and the third row's code and the first row's name clicked: each row keeps what was typed in it.

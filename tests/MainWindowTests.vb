@@ -122,6 +122,30 @@ Public Class MainWindowTests
                  End Sub)
     End Sub
 
+    ''' <summary>A tab-separated file, and a file whose extension is in capitals, import their names.</summary>
+    <Theory>
+    <InlineData(True, ".csv")>
+    <InlineData(False, ".CSV")>
+    Public Sub ImportCsvTakesTabsAndACapitalExtension(ByVal tabs As Boolean, ByVal extension As String)
+        Dim csv = TempFile("import", extension)
+        Dim separator = If(tabs, vbTab, ";")
+        File.WriteAllText(csv, "NERI" & separator & "7" & vbCrLf & "GIALLI" & separator & "8" & vbCrLf & "BLU" & separator & "9" & vbCrLf)
+        WithList(Sub(view)
+                     Answer(Of frmExcel)(Sub(f)
+                                             f.TxtBoxFileName.Text = csv
+                                             If tabs Then f.rbTab.Checked = True Else f.rbPuntoVirgola.Checked = True
+                                             f.CBScartaPrimaRiga.Checked = False
+                                             f.CbColCampoNome.SelectedIndex = 1
+                                             f.CbColCodDiretto.SelectedIndex = 2
+                                             f.btnOk.PerformClick()
+                                         End Sub)
+                     view.BtnImportExcel.PerformClick()
+                     Pump(100)
+                     Assert.Equal(New String() {"NERI", "GIALLI", "BLU"}, Names())
+                     Assert.Empty(Messages)
+                 End Sub)
+    End Sub
+
     <Fact>
     Public Sub ExitWithChangesAsksToSave()
         WithList(Sub(view)
