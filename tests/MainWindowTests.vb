@@ -97,21 +97,26 @@ Public Class MainWindowTests
                  End Sub)
     End Sub
 
+    ''' <summary>Imports csv through Import CSV: the separator's button, name and code columns 1 and 2.</summary>
+    Private Shared Sub ImportCsv(ByVal view As frmDataView, ByVal csv As String, ByVal separator As Func(Of frmExcel, RadioButton), ByVal skipFirstLine As Boolean)
+        Answer(Of frmExcel)(Sub(f)
+                                f.TxtBoxFileName.Text = csv
+                                separator(f).Checked = True
+                                f.CBScartaPrimaRiga.Checked = skipFirstLine
+                                f.CbColCampoNome.SelectedIndex = 1
+                                f.CbColCodDiretto.SelectedIndex = 2
+                                f.btnOk.PerformClick()
+                            End Sub)
+        view.BtnImportExcel.PerformClick()
+        Pump(100)
+    End Sub
+
     <Fact>
     Public Sub ImportCsvReadsTheChosenColumnsAndWritesTheXml()
         Dim csv = TempFile("import", ".csv")
         File.WriteAllText(csv, "Name;Code" & vbCrLf & "NERI;7" & vbCrLf & "GIALLI;8" & vbCrLf)
         WithList(Sub(view)
-                     Answer(Of frmExcel)(Sub(f)
-                                             f.TxtBoxFileName.Text = csv
-                                             f.rbPuntoVirgola.Checked = True
-                                             f.CBScartaPrimaRiga.Checked = True
-                                             f.CbColCampoNome.SelectedIndex = 1
-                                             f.CbColCodDiretto.SelectedIndex = 2
-                                             f.btnOk.PerformClick()
-                                         End Sub)
-                     view.BtnImportExcel.PerformClick()
-                     Pump(100)
+                     ImportCsv(view, csv, Function(f) f.rbPuntoVirgola, True)
                      Assert.Equal(New String() {"NERI", "GIALLI"}, Names())
                      Assert.Equal(8, PublicVar.dtName.Rows(1)("Codice"))
                      Assert.Equal(Path.ChangeExtension(csv, ".xml"), PublicVar.XMLPath)
@@ -131,16 +136,7 @@ Public Class MainWindowTests
         Dim separator = If(tabs, vbTab, ";")
         File.WriteAllText(csv, "NERI" & separator & "7" & vbCrLf & "GIALLI" & separator & "8" & vbCrLf & "BLU" & separator & "9" & vbCrLf)
         WithList(Sub(view)
-                     Answer(Of frmExcel)(Sub(f)
-                                             f.TxtBoxFileName.Text = csv
-                                             If tabs Then f.rbTab.Checked = True Else f.rbPuntoVirgola.Checked = True
-                                             f.CBScartaPrimaRiga.Checked = False
-                                             f.CbColCampoNome.SelectedIndex = 1
-                                             f.CbColCodDiretto.SelectedIndex = 2
-                                             f.btnOk.PerformClick()
-                                         End Sub)
-                     view.BtnImportExcel.PerformClick()
-                     Pump(100)
+                     ImportCsv(view, csv, Function(f) If(tabs, f.rbTab, f.rbPuntoVirgola), False)
                      Assert.Equal(New String() {"NERI", "GIALLI", "BLU"}, Names())
                      Assert.Empty(Messages)
                  End Sub)

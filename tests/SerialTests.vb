@@ -28,6 +28,16 @@ Public Class SerialTests
         Return Stored(device).Names.Select(Function(e) String.Join(";", e.Name, e.Code, e.CodeInd, e.Plot, e.Key)).OrderBy(Function(s) s).ToArray()
     End Function
 
+    ''' <summary>Clicks a download button of the main window, then Download and OK in frmDwld.</summary>
+    Private Shared Sub PressDownload(ByVal button As Button)
+        Answer(Of frmDwld)(Sub(f)
+                               f.btnDwld.PerformClick()
+                               f.btnAnnulla.PerformClick()
+                           End Sub)
+        button.PerformClick()
+        Pump(100)
+    End Sub
+
     ''' <summary>Starts the program on the list and clicks the download button and Download.</summary>
     Private Shared Sub Download(ByVal list As String, ByVal choose As Action(Of frmSet), Optional ByVal before As Action(Of frmDataView) = Nothing)
         Run(Sub()
@@ -35,12 +45,7 @@ Public Class SerialTests
                 Dim view = StartTests.StartWith(list, choose)
                 Try
                     If before IsNot Nothing Then before(view)
-                    Answer(Of frmDwld)(Sub(f)
-                                           f.btnDwld.PerformClick()
-                                           f.btnAnnulla.PerformClick()
-                                       End Sub)
-                    view.BtnDownload.PerformClick()
-                    Pump(100)
+                    PressDownload(view.BtnDownload)
                 Finally
                     StartTests.CloseAll()
                 End Try
@@ -155,12 +160,7 @@ Public Class SerialTests
                                                                 End Sub
                                                    Dim download = Sub()
                                                                       Messages.Clear()
-                                                                      Answer(Of frmDwld)(Sub(d)
-                                                                                             d.btnDwld.PerformClick()
-                                                                                             d.btnAnnulla.PerformClick()
-                                                                                         End Sub)
-                                                                      view.BtnDownload.PerformClick()
-                                                                      Pump(100)
+                                                                      PressDownload(view.BtnDownload)
                                                                       results.Add(Messages.Contains(PublicVar.Text41(PublicVar.Language)))
                                                                   End Sub
                                                    download()
@@ -223,12 +223,7 @@ Public Class SerialTests
                                                               End Sub
                                                    find("BIANCHI")
                                                    Assert.True(view.Enabled, "after Find")
-                                                   Answer(Of frmDwld)(Sub(f)
-                                                                          f.btnDwld.PerformClick()
-                                                                          f.btnAnnulla.PerformClick()
-                                                                      End Sub)
-                                                   view.BtnDownload.PerformClick()
-                                                   Pump(100)
+                                                   PressDownload(view.BtnDownload)
                                                    Assert.True(view.Enabled, "after Download")
                                                    Answer(Of frmUpl)(Sub(f) f.btnUpl.PerformClick())
                                                    view.BtnUpload.PerformClick()
@@ -277,11 +272,7 @@ Public Class SerialTests
                                              Sub(view)
                                                  PublicVar.dtPwd.Rows.Add(password)
                                                  PublicVar.dtPwd.Rows.Add("123")
-                                                 Answer(Of frmDwld)(Sub(f)
-                                                                        f.btnDwld.PerformClick()
-                                                                        f.btnAnnulla.PerformClick()
-                                                                    End Sub)
-                                                 view.BtnDownloadPwd.PerformClick()
+                                                 PressDownload(view.BtnDownloadPwd)
                                              End Sub)
                                        Assert.Equal(PublicVar.Text41(PublicVar.Language), Messages.Last())
                                        Assert.Equal(New String() {expected, "000123"}.OrderBy(Function(p) p), Stored(device).Passwords.OrderBy(Function(p) p))
@@ -303,11 +294,7 @@ Public Class SerialTests
                                                  view.CBEnFindNamesMess.Checked = True
                                                  view.RbCh14FindNamesMess.Checked = True
                                                  view.TbFindNamesMsg.Text = "FIND"
-                                                 Answer(Of frmDwld)(Sub(f)
-                                                                        f.btnDwld.PerformClick()
-                                                                        f.btnAnnulla.PerformClick()
-                                                                    End Sub)
-                                                 view.BtnDownloadAdv.PerformClick()
+                                                 PressDownload(view.BtnDownloadAdv)
                                              End Sub)
                                        Assert.Equal(PublicVar.Text41(PublicVar.Language), Messages.Last())
                                        Dim m = Stored(device).Messages
