@@ -300,10 +300,19 @@ Partial Public Class frmDataView
     ''' <summary>
     ''' Mono's DataGrid, moving to a cell, commits that cell from its column's editor, which may
     ''' still hold the text last typed in another row. A hidden editor is marked as not editing, so
-    ''' nothing is committed from it until the user types in it again.
+    ''' nothing is committed from it until the user types in it again. When the list is rebuilt (the
+    ''' shuffle and the sorts), Mono's grid also opens an editor on each row it passes through and
+    ''' leaves the last one on screen with that row's text, so every edit is ended here: a move
+    ''' that the user makes opens the new cell's editor after this event.
     ''' </summary>
     Private Sub DataGrid_CurrentCellChanged(sender As System.Object, e As System.EventArgs) Handles DataGrid1.CurrentCellChanged, DataGridPwd.CurrentCellChanged
-        For Each c As Control In DirectCast(sender, DataGrid).Controls
+        Dim grid As DataGrid = DirectCast(sender, DataGrid)
+        For Each style As DataGridTableStyle In grid.TableStyles
+            For Each column As DataGridColumnStyle In style.GridColumnStyles
+                grid.EndEdit(column, grid.CurrentCell.RowNumber, True)
+            Next
+        Next
+        For Each c As Control In grid.Controls
             If TypeOf c Is DataGridTextBox AndAlso Not c.Visible Then DirectCast(c, DataGridTextBox).IsInEditOrNavigateMode = True
         Next
     End Sub

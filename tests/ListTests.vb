@@ -22,10 +22,13 @@ Public Class ListTests
         Return PublicVar.dtName.Rows.Cast(Of DataRow)().Where(Function(r) r.RowState <> DataRowState.Deleted).Select(Function(r) If(IsDBNull(r(name)), "", CStr(r(name)))).ToArray()
     End Function
 
-    ''' <summary>Clicks the cell at row, column of grid as the mouse does.</summary>
+    ''' <summary>Clicks the cell at row, column of grid as the mouse does: a cell editor shown over it takes the click.</summary>
     Friend Shared Sub ClickCell(ByVal grid As DataGrid, ByVal row As Integer, ByVal column As Integer)
         Dim cell = grid.GetCellBounds(row, column)
-        Click(grid, cell.X + 4, cell.Y + cell.Height \ 2)
+        Dim point As New Drawing.Point(cell.X + 4, cell.Y + cell.Height \ 2)
+        Dim target As Control = grid.Controls.OfType(Of DataGridTextBox)().FirstOrDefault(Function(b) b.Visible AndAlso b.Bounds.Contains(point))
+        If target Is Nothing Then target = grid Else point.Offset(-target.Left, -target.Top)
+        Click(target, point.X, point.Y)
     End Sub
 
     ''' <summary>Types text into grid as the keyboard does, each key into the cell editor shown then.</summary>

@@ -34,7 +34,7 @@ Public Class SerialTests
                                f.btnDwld.PerformClick()
                                f.btnAnnulla.PerformClick()
                            End Sub)
-        button.PerformClick()
+        Click(button, 5, 5)
         Pump(100)
     End Sub
 
@@ -240,6 +240,42 @@ Public Class SerialTests
                                                    StartTests.CloseAll()
                                                End Try
                                            End Sub)
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Three rows typed, Download refused for a code over 240, the code corrected, then two downloads:
+    ''' the grid shows each row's own code, and clicks on its cells move no code into another row.
+    ''' </summary>
+    <Fact>
+    Public Sub CodeCorrectedAfterARefusedDownloadStaysInItsRow()
+        WithModule("simplebus", 0, Sub(device)
+                                       ListTests.WithView("", Sub(view)
+                                                                  Dim grid = view.DataGrid1
+                                                                  Dim typed = New String() {"ROSSI" & vbTab & "12", "BIANCHI" & vbTab & "7", "VERDI" & vbTab & "300"}
+                                                                  For row = 0 To 2
+                                                                      ListTests.ClickCell(grid, row, 0)
+                                                                      ListTests.TypeInGrid(grid, typed(row) & vbCr)
+                                                                  Next
+                                                                  Click(view.BtnDownload, 5, 5)
+                                                                  Pump(100)
+                                                                  Assert.Equal(PublicVar.Text82(PublicVar.Language), Messages.Last())
+                                                                  ListTests.ClickCell(grid, 2, 1)
+                                                                  grid.Controls.OfType(Of DataGridTextBox)().Single(Function(b) b.Visible).SelectAll()
+                                                                  ListTests.TypeInGrid(grid, "30" & vbCr)
+                                                                  For pass = 1 To 2
+                                                                      PressDownload(view.BtnDownload)
+                                                                      For Each box In grid.Controls.OfType(Of DataGridTextBox)().Where(Function(b) b.Visible)
+                                                                          Dim cell = grid.HitTest(box.Left + 1, box.Top + 1)
+                                                                          Assert.Equal(grid(cell.Row, cell.Column).ToString(), box.Text)
+                                                                      Next
+                                                                      ListTests.ClickCell(grid, 2, 1)
+                                                                      ListTests.ClickCell(grid, 0, 1)
+                                                                      ListTests.ClickCell(grid, 0, 0)
+                                                                      Assert.Equal(New String() {"BIANCHI;7", "ROSSI;12", "VERDI;30"}, ListTests.Column("Utente").Zip(ListTests.Column("Codice"), Function(n, c) n & ";" & c).OrderBy(Function(s) s).ToArray())
+                                                                      Assert.Equal(New String() {"BIANCHI;7;;0;", "ROSSI;12;;0;", "VERDI;30;;0;"}, Rows(device))
+                                                                  Next
+                                                              End Sub)
                                    End Sub)
     End Sub
 
