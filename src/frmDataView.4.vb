@@ -517,6 +517,9 @@ Partial Public Class frmDataView
 
         'Set the table style into the table.
         DataGrid1.TableStyles.Add(GridTableStyle1)
+        For Each column As DataGridTextBoxColumn In GridTableStyle1.GridColumnStyles
+            AddHandler column.TextBox.KeyPress, AddressOf DataGridTextBox_KeyPress
+        Next
 
         ' The name column's textbox is exposed through PublicVar, and the key handlers are
         ' attached to this new textbox.
@@ -585,6 +588,7 @@ Partial Public Class frmDataView
 
         'Set the table style into the table.
         DataGridPwd.TableStyles.Add(GridTableStyle2)
+        AddHandler CodiceNumPwdTextBoxColumn.TextBox.KeyPress, AddressOf DataGridTextBox_KeyPress
 
         PublicVar.CampoPwdTextBoxColumn = CodiceNumPwdTextBoxColumn 'Column Collegata alla TextBox
         PublicVar.CampoPwdGridTextBox = CType(PublicVar.CampoPwdTextBoxColumn.TextBox, DataGridTextBox)

@@ -317,6 +317,19 @@ Partial Public Class frmDataView
         Next
     End Sub
 
+    ''' <summary>
+    ''' Mono hands the character of the Tab that moved the grid to another cell to the editor that
+    ''' the key left, now hidden, which then counts as typed in and is committed into the row that its
+    ''' column reaches next. A character for a hidden editor is dropped and the editor left unedited.
+    ''' </summary>
+    Private Sub DataGridTextBox_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+        Dim box As DataGridTextBox = DirectCast(sender, DataGridTextBox)
+        If Not box.Visible Then
+            e.Handled = True
+            box.IsInEditOrNavigateMode = True
+        End If
+    End Sub
+
     Private Sub DataGrid1_Leave(sender As System.Object, e As System.EventArgs) Handles DataGrid1.Leave
         ' Recounts the names on leaving the grid so the status bar reflects rows added or deleted
         ' there.

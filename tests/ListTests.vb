@@ -338,7 +338,8 @@ Public Class ListTests
 
     ''' <summary>
     ''' Three rows typed into an empty list, as a user types them, then the second row's code changed
-    ''' and the third row's code and the first row's name clicked: each row keeps what was typed in it.
+    ''' and the third row's code and the first row's name clicked, then the first row's code changed
+    ''' and left with Tab through the next row: each row keeps what was typed in it.
     ''' </summary>
     <Fact>
     Public Sub RowsTypedIntoTheGridsStayWhereTheyWereTyped()
@@ -354,6 +355,11 @@ Public Class ListTests
                          Pump(100)
                          Assert.Equal(New String() {"ROSSI", "BIANCHI", "VERDI"}, Column("Utente"))
                          Assert.Equal(New String() {"1", "7", "3"}, Column("Codice"))
+                         ClickCell(grid, 0, 1)
+                         TypeInGrid(grid, "9" & vbTab & vbTab & vbTab)
+                         ClickCell(grid, 0, 0)
+                         Assert.Equal(New String() {"ROSSI", "BIANCHI", "VERDI"}, Column("Utente"))
+                         Assert.Equal(New String() {"9", "7", "3"}, Column("Codice"))
                      End Sub)
         WithView("", Sub(view)
                          view.TabControl1.SelectedTab = view.TabPassword
