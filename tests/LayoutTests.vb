@@ -55,24 +55,18 @@ Public Class LayoutTests
 
     <Fact>
     Public Sub EveryTextIsTallEnoughToBeDrawnAndAvanzateShowsOnlyDownload()
-        Run(Sub()
-                Reset()
-                Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"))
-                Try
-                    Dim faults As New List(Of String)
-                    For Each f In New Form() {New frmSet(), view, New frmConfig(), New frmFind(), New frmClearInfo(), New frmClrAllInfo(), New frmReqToSave(), New frmExcel(";"), New frmDwld(), New frmUpl(), New frmAbout()}
-                        f.Show()
-                        Pump(100)
-                        CheckTextHeights(f, faults)
-                    Next
-                    Assert.Empty(faults)
-                    view.TabControl1.SelectedTab = view.TabAvanzate
-                    Pump(100)
-                    Assert.Equal(New String() {"BtnDownloadAdv"}, view.TabAvanzate.Controls.OfType(Of Button)().Where(Function(b) b.Visible).Select(Function(b) b.Name).ToArray())
-                Finally
-                    StartTests.CloseAll()
-                End Try
-            End Sub)
+        ListTests.WithView("ROSSI;1", Sub(view)
+                                          Dim faults As New List(Of String)
+                                          For Each f In New Form() {New frmSet(), view, New frmConfig(), New frmFind(), New frmClearInfo(), New frmClrAllInfo(), New frmReqToSave(), New frmExcel(";"), New frmDwld(), New frmUpl(), New frmAbout()}
+                                              f.Show()
+                                              Pump(100)
+                                              CheckTextHeights(f, faults)
+                                          Next
+                                          Assert.Empty(faults)
+                                          view.TabControl1.SelectedTab = view.TabAvanzate
+                                          Pump(100)
+                                          Assert.Equal(New String() {"BtnDownloadAdv"}, view.TabAvanzate.Controls.OfType(Of Button)().Where(Function(b) b.Visible).Select(Function(b) b.Name).ToArray())
+                                      End Sub)
     End Sub
 
     <Fact>

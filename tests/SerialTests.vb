@@ -143,39 +143,33 @@ Public Class SerialTests
     Public Sub MultiDownloadIdByArrowsOrTypedIsTheAddressSent()
         Dim results As New List(Of Boolean)
         WithModule("simplebus", 0, Sub(device)
-                                       Run(Sub()
-                                               Reset()
-                                               Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1"),
-                                                   Sub(f)
-                                                       f.CheckBoxMultiDown.Checked = True
-                                                       Dim spinner = f.NumericUpDown1.Controls.Cast(Of Control)().Single(Function(c) Not TypeOf c Is TextBox)
-                                                       For i = 1 To 5
-                                                           Click(spinner, spinner.Width \ 2, 2)
-                                                       Next
-                                                   End Sub)
-                                               Try
-                                                   Dim typeId = Sub(box As NumericUpDown, id As String)
-                                                                    box.Select(0, box.Text.Length)
-                                                                    Type(box, id)
-                                                                End Sub
-                                                   Dim download = Sub()
-                                                                      Messages.Clear()
-                                                                      PressDownload(view.BtnDownload)
-                                                                      results.Add(Messages.Contains(PublicVar.Text41(PublicVar.Language)))
-                                                                  End Sub
-                                                   download()
-                                                   typeId(view.NumericUpDown1, "0")
-                                                   download()
-                                                   Answer(Of frmConfig)(Sub(f)
-                                                                            typeId(f.NumericUpDown1, "5")
-                                                                            f.btnOK.PerformClick()
-                                                                        End Sub)
-                                                   ClickToolBar(view.ToolBar1, 5)
-                                                   download()
-                                               Finally
-                                                   StartTests.CloseAll()
-                                               End Try
-                                           End Sub)
+                                       ListTests.WithView("ROSSI;1", Sub(view)
+                                                                         Dim typeId = Sub(box As NumericUpDown, id As String)
+                                                                                          box.Select(0, box.Text.Length)
+                                                                                          Type(box, id)
+                                                                                      End Sub
+                                                                         Dim download = Sub()
+                                                                                            Messages.Clear()
+                                                                                            PressDownload(view.BtnDownload)
+                                                                                            results.Add(Messages.Contains(PublicVar.Text41(PublicVar.Language)))
+                                                                                        End Sub
+                                                                         download()
+                                                                         typeId(view.NumericUpDown1, "0")
+                                                                         download()
+                                                                         Answer(Of frmConfig)(Sub(f)
+                                                                                                  typeId(f.NumericUpDown1, "5")
+                                                                                                  f.btnOK.PerformClick()
+                                                                                              End Sub)
+                                                                         ClickToolBar(view.ToolBar1, 5)
+                                                                         download()
+                                                                     End Sub,
+                                                          Sub(f)
+                                                              f.CheckBoxMultiDown.Checked = True
+                                                              Dim spinner = f.NumericUpDown1.Controls.Cast(Of Control)().Single(Function(c) Not TypeOf c Is TextBox)
+                                                              For i = 1 To 5
+                                                                  Click(spinner, spinner.Width \ 2, 2)
+                                                              Next
+                                                          End Sub)
                                    End Sub, address:=5)
         PublicVar.MultiDownload = False
         Assert.Equal(New Boolean() {True, False, True}, results.ToArray())
@@ -210,36 +204,30 @@ Public Class SerialTests
     Public Sub DialogsGiveTheMainWindowBack()
         Dim other = StartTests.WriteList("NERI;4")
         WithModule("simplebus", 0, Sub(device)
-                                       Run(Sub()
-                                               Reset()
-                                               Dim view = StartTests.StartWith(StartTests.WriteList("ROSSI;1", "BIANCHI;2"))
-                                               Try
-                                                   Dim find = Sub(name As String)
-                                                                  Answer(Of frmFind)(Sub(f)
-                                                                                         f.TxtBox1.Text = name
-                                                                                         f.BtnTrova.PerformClick()
-                                                                                     End Sub)
-                                                                  ClickToolBar(view.ToolBar1, 2)
-                                                              End Sub
-                                                   find("BIANCHI")
-                                                   Assert.True(view.Enabled, "after Find")
-                                                   PressDownload(view.BtnDownload)
-                                                   Assert.True(view.Enabled, "after Download")
-                                                   Answer(Of frmUpl)(Sub(f) f.btnUpl.PerformClick())
-                                                   view.BtnUpload.PerformClick()
-                                                   Pump(100)
-                                                   Assert.True(view.Enabled, "after Upload")
-                                                   Answer(Of frmReqToSave)(Sub(f) f.btnNo.PerformClick())
-                                                   AnswerFile(other)
-                                                   ClickToolBar(view.ToolBar1, 0)
-                                                   Assert.True(view.Enabled, "after the save prompt")
-                                                   find("NERI")
-                                                   Assert.Equal(0, PublicVar.SelRecord)
-                                                   Assert.Equal(New String() {PublicVar.Text41(PublicVar.Language), PublicVar.Text37(PublicVar.Language)}, Messages.ToArray())
-                                               Finally
-                                                   StartTests.CloseAll()
-                                               End Try
-                                           End Sub)
+                                       ListTests.WithView("ROSSI;1|BIANCHI;2", Sub(view)
+                                                                                   Dim find = Sub(name As String)
+                                                                                                  Answer(Of frmFind)(Sub(f)
+                                                                                                                         f.TxtBox1.Text = name
+                                                                                                                         f.BtnTrova.PerformClick()
+                                                                                                                     End Sub)
+                                                                                                  ClickToolBar(view.ToolBar1, 2)
+                                                                                              End Sub
+                                                                                   find("BIANCHI")
+                                                                                   Assert.True(view.Enabled, "after Find")
+                                                                                   PressDownload(view.BtnDownload)
+                                                                                   Assert.True(view.Enabled, "after Download")
+                                                                                   Answer(Of frmUpl)(Sub(f) f.btnUpl.PerformClick())
+                                                                                   view.BtnUpload.PerformClick()
+                                                                                   Pump(100)
+                                                                                   Assert.True(view.Enabled, "after Upload")
+                                                                                   Answer(Of frmReqToSave)(Sub(f) f.btnNo.PerformClick())
+                                                                                   AnswerFile(other)
+                                                                                   ClickToolBar(view.ToolBar1, 0)
+                                                                                   Assert.True(view.Enabled, "after the save prompt")
+                                                                                   find("NERI")
+                                                                                   Assert.Equal(0, PublicVar.SelRecord)
+                                                                                   Assert.Equal(New String() {PublicVar.Text41(PublicVar.Language), PublicVar.Text37(PublicVar.Language)}, Messages.ToArray())
+                                                                               End Sub)
                                    End Sub)
     End Sub
 
