@@ -874,11 +874,11 @@ Module PublicVar
 
     Public Text88() As String = {"ATTENZIONE: Questa fase richiede che la rubrica sia vuota,si desidera cancellarla?", "WARNING:This process requires an empty directory,do you want to delete all directory entries?", _
         "ATTENTION:Cette étape requiert que le répertoire soit vide,désirez-vous l'effacer?", "ACHTUNG:Dieser Schritt erfordert,dass das Telefonbuch leer ist.Möchten Sie dieses löschen?", _
-        "ATENÇÃO:Esta fase exige que a rubrica esteja vazia,quer apagar?", "ADVARSEL:Denne fase kræver,at rubrikken er tom. Ønsker du at slette den?", "HUOM.:Muistio ei ole tyhjä", "WAARSCHUWING:Deze bewerking vereist een leeg geheugen,wilt u alle verwijderen?", _
+        "ATENÇÃO:Esta fase exige que a rubrica esteja vazia,quer apagar?", "ADVARSEL:Denne fase kræver,at rubrikken er tom. Ønsker du at slette den?", "HUOM.: Tämä vaihe vaatii tyhjän muistion, haluatko poistaa sen?", "WAARSCHUWING:Deze bewerking vereist een leeg geheugen,wilt u alle verwijderen?", _
         "ATENCIÓN:Esta fase requiere que el directorio esté vacío,desea borrarlo?", "VARNING: Denna åtgärd kräver ett tomt register. Vill du radera alla poster ur registret?", "ADVARSEL: Denne operasjonen krever et tomt register, vil du slette hele registeret?"}
 
-    Public Text89() As String = {"ATTENZIONE: La rubrica è vuota", "WARNING: Directory is empty", "ATTENTION: Le répertoire est vide", "ACHTUNG: Das Telefonbuch ist leer", "ATENÇÃO: A rubrica está vazia", "ADVARSEL: Modulet indeholder data", _
-    "HUOM.: Tämä vaihe vaatii tyhjän muistion, haluatko poistaa sen?", "WAARSCHUWING: Geheugen is niet leeg", "ATENCIÓN: El directorio está vacío", "OBS: Registret har inga poster inlagda", "OBS: Registret er tomt"}
+    Public Text89() As String = {"ATTENZIONE: La rubrica è vuota", "WARNING: Directory is empty", "ATTENTION: Le répertoire est vide", "ACHTUNG: Das Telefonbuch ist leer", "ATENÇÃO: A rubrica está vazia", "ADVARSEL: Rubrikken er tom", _
+    "HUOM.: Muistio on tyhjä", "WAARSCHUWING: Geheugen is leeg", "ATENCIÓN: El directorio está vacío", "OBS: Registret har inga poster inlagda", "OBS: Registret er tomt"}
 
     Public Text90() As String = {"Art.1249B Upload", "Model 1249B Upload", "Upload Art. 1249B", "Upload Art. 1249B", "Art.1249B Upload", "Art.1249B Upload", _
         "Art.1249B Upload", "Model 1249B Upload", "Art.1249B Upload", "SB1249B Uppladdning", "SB1249B Opplasting"}
@@ -899,7 +899,7 @@ Module PublicVar
 
     Public Text95() As String = {"Il file è stato modificato e verrà sovrascritto,si desidera salvarlo?", "The file has changed and will be overwritten, do you want to save it?", _
         "Le fichier a été modifié et il sera écrasé,désirez-vous l'enregistrer", "Die Datei wurde geändert, und wird überschrieben. Möchten Sie sie speichern?", "O arquivo foi modificado e será sebrescrito,quer salvar?", "Filen er ændret og vil blive overskrevet. Ønsker du at gemme?", _
-        "Tiedostoa on muutettu ja se päällekirjoitetaan, haluatko tallentaa sen?", "De file is gewijzigd en zal overschreven worden, wilt u opslaan?", "El archivo se ha modificado y se sobrescribirá,desea guardarlo?", "Filen har ändrats och kommer skrivas över. Vill du spara den?", "Sorter register databasen alfabetisk"}
+        "Tiedostoa on muutettu ja se päällekirjoitetaan, haluatko tallentaa sen?", "De file is gewijzigd en zal overschreven worden, wilt u opslaan?", "El archivo se ha modificado y se sobrescribirá,desea guardarlo?", "Filen har ändrats och kommer skrivas över. Vill du spara den?", "Filen er endret og vil bli overskrevet. Vil du lagre den?"}
 
     Public Text96() As String = {"Eliminazione utenti da rubrica in corso...", "Deleting directory users ...", "Elimination de corresp. du répertoire en cours...", _
         "Teilnehmer werden aus Telefonbuch gelöscht...", "Eliminação usuários da rubrica em curso...", "Brugere fjernes fra navnemodulet...", _

@@ -46,8 +46,8 @@ Public Class csvHelper
             End If
 
         Catch ex As Exception
-            ' Any failure ends reading, and the rows added so far are still returned.
-            MessageBox.Show("Exce " + ex.Message)
+            ' Any failure ends reading and goes to the caller, which reports it.
+            Throw
         End Try
         Return csvData
 

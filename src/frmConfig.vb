@@ -7,6 +7,11 @@ Public Class frmConfig
     ''' </summary>
     Dim Art3360_Com As Integer = -1
     ''' <summary>
+    ''' SysType as the dialog found it: the bus radio handlers change it at once, so Cancel puts it
+    ''' back.
+    ''' </summary>
+    Dim OldSysType As Byte = PublicVar.SysType
+    ''' <summary>
     ''' The order is required. InitializeComponent creates the controls. SelectLangSet gives
     ''' COM1-COM4 their base text, which CheckForPorts then extends. The combos are bound before
     ''' LoadSettings sets their SelectedIndex. CheckForPorts may rewrite PublicVar.COMPort, and only
@@ -201,10 +206,11 @@ Public Class frmConfig
     End Sub
 
     ''' <summary>
-    ''' Closes without writing port, mode or upload settings. SysType may already have been changed
-    ''' by the bus radio handlers, and COMPort by CheckForPorts.
+    ''' Closes without writing port, mode or upload settings, and puts back the SysType that the bus
+    ''' radio handlers may have changed. COMPort may already have been changed by CheckForPorts.
     ''' </summary>
     Private Sub BtnAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAnnulla.Click
+        PublicVar.SysType = OldSysType
         Me.Close()
     End Sub
 

@@ -332,23 +332,23 @@ Partial Public Class frmDataView
     Private Sub SaveFileDlg1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDlg1.FileOk
 
         If PublicVar.GestNames Then
-            ' Changes are accepted before writing, so HasChanges is false after a save and the
-            ' next open does not ask to save again.
-            PublicVar.dsName.AcceptChanges()
+            ' Changes are accepted once written, so HasChanges is false after a save and the
+            ' next open does not ask to save again; a write that fails leaves them to save.
             PublicVar.XMLPath = SaveFileDlg1.FileName
             PublicVar.FileName = Path.GetFileName(PublicVar.XMLPath)
             DataGrid1.CaptionText = PublicVar.FileName
             PublicVar.dsName.WriteXml(PublicVar.XMLPath)
+            PublicVar.dsName.AcceptChanges()
             StatusBar1.Panels(0).Text = PublicVar.XMLPath
             Exit Sub
         End If
 
         If PublicVar.GestPasswords Then
-            PublicVar.dsPwd.AcceptChanges()
             PublicVar.XMLPwdPath = SaveFileDlg1.FileName
             PublicVar.FileNamePwd = Path.GetFileName(PublicVar.XMLPwdPath)
             DataGridPwd.CaptionText = PublicVar.FileNamePwd
             PublicVar.dsPwd.WriteXml(PublicVar.XMLPwdPath)
+            PublicVar.dsPwd.AcceptChanges()
             StatusBar1.Panels(0).Text = PublicVar.XMLPwdPath
             Exit Sub
         End If
@@ -673,7 +673,12 @@ Partial Public Class frmDataView
             PublicVar.nRecord = 0
             ResetColumnProperty()
 
-            PublicVar.dsName.ReadXml(PublicVar.XMLPath)
+            ' A file that cannot be read is reported, and the rows read before the fault stay.
+            Try
+                PublicVar.dsName.ReadXml(PublicVar.XMLPath)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
+            End Try
             PublicVar.dsName.AcceptChanges()
             ' After an append, the path becomes the sentinel so the status bar shows Text30
             ' instead of the last file read.
@@ -698,7 +703,8 @@ Partial Public Class frmDataView
             End If
 
             PublicVar.LoadingFile = False
-            PublicVar.dsChanged = False
+            ' A replaced list has nothing left to save; a merged one keeps the flag set above.
+            If Not PublicVar.AddDataset Then PublicVar.dsChanged = False
             SetColumnProperty(False)
             Exit Sub
         End If
@@ -716,7 +722,11 @@ Partial Public Class frmDataView
             DataGridPwd.CaptionText = PublicVar.FileNamePwd
             ResetColumnPwdProperty()
 
-            PublicVar.dsPwd.ReadXml(PublicVar.XMLPwdPath)
+            Try
+                PublicVar.dsPwd.ReadXml(PublicVar.XMLPwdPath)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
+            End Try
             PublicVar.dsPwd.AcceptChanges()
             If PublicVar.AddDataset Then PublicVar.XMLPwdPath = "NotAValidPath"
 

@@ -50,12 +50,14 @@ Partial Public Class frmDataView
             'salva il database dei Nominativi prima di scaricare
             Try
                 ' Constraints are cleared before writing and stay cleared afterwards until
-                ' SetColumnProperty runs again. Path errors from WriteXml are swallowed, and the
-                ' check below decides whether to ask for a file name.
+                ' SetColumnProperty runs again. A list with no file is not written, and a path
+                ' that WriteXml refuses becomes the marker, so the check below asks for a file.
                 ResetColumnProperty()
-                dsName.WriteXml(XMLPath)
+                If XMLPath <> "NotAValidPath" Then dsName.WriteXml(XMLPath)
             Catch eDirPath As System.IO.PathTooLongException
+                XMLPath = "NotAValidPath"
             Catch eNotSupp As System.NotSupportedException
+                XMLPath = "NotAValidPath"
             End Try
 
             ' This marker is set after a merge, when there is no single source file to save back
@@ -89,9 +91,11 @@ Partial Public Class frmDataView
             'salva il database delle Password prima di scaricare
             Try
                 ResetColumnPwdProperty()
-                dsPwd.WriteXml(XMLPwdPath)
+                If XMLPwdPath <> "NotAValidPath" Then dsPwd.WriteXml(XMLPwdPath)
             Catch eDirPath As System.IO.PathTooLongException
+                XMLPwdPath = "NotAValidPath"
             Catch eNotSupp As System.NotSupportedException
+                XMLPwdPath = "NotAValidPath"
             End Try
 
             If XMLPwdPath = "NotAValidPath" Then
@@ -242,7 +246,11 @@ Partial Public Class frmDataView
                     ' SetColumnProperty(False) at the end reapplies them.
                     ResetColumnProperty()
                     LoadingFile = True
-                    dsName.ReadXml(NodePath(TreeView.SelectedNode))
+                    Try
+                        dsName.ReadXml(NodePath(TreeView.SelectedNode))
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
+                    End Try
                     dsName.AcceptChanges()
 
                     ' A merged list has no single file behind it, so this marker makes SaveDataset
@@ -295,7 +303,11 @@ Partial Public Class frmDataView
 
                     ResetColumnPwdProperty()
                     LoadingFile = True
-                    dsPwd.ReadXml(NodePath(TreeView.SelectedNode))
+                    Try
+                        dsPwd.ReadXml(NodePath(TreeView.SelectedNode))
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Exclamation, Application.ProductName)
+                    End Try
                     dsPwd.AcceptChanges()
 
 

@@ -12,6 +12,7 @@ Partial Public Class frmDataView
         Dim rand As New Random(DateTime.Now.Millisecond)
         Dim Row As DataRow
         Dim nIndex As Integer
+        Dim ReadOK As Boolean = True
         Dim dlg As New frmExcel(m_SeparatoreElenco)
 
         dlg.ShowDialog(Me)
@@ -76,6 +77,7 @@ Partial Public Class frmDataView
                 Next
             Catch ex As Exception
                 MessageBox.Show(ex.Message, Application.ProductName)
+                ReadOK = False
             End Try
             ' Marks every imported row as unchanged, so the new table starts with no pending
             ' edits.
@@ -90,8 +92,9 @@ Partial Public Class frmDataView
             PublicVar.XMLPath = PublicVar.XMLPath & ".xml"
             PublicVar.FileName = Path.GetFileName(PublicVar.XMLPath)
             DataGrid1.CaptionText = PublicVar.FileName
-            ' The XML is written next to the CSV and replaces any file of the same name.
-            PublicVar.dsName.WriteXml(PublicVar.XMLPath)
+            ' The XML is written next to the CSV and replaces any file of the same name, unless
+            ' the CSV could not be read.
+            If ReadOK Then PublicVar.dsName.WriteXml(PublicVar.XMLPath)
             DataGrid1.DataSource = PublicVar.dtName
             PublicVar.nRecord = PublicVar.dsName.Name.Rows.Count
             If PublicVar.nRecord = -1 Then
@@ -118,6 +121,7 @@ Partial Public Class frmDataView
 
         Dim rand As New Random(DateTime.Now.Millisecond)
         Dim Row As DataRow
+        Dim ReadOK As Boolean = True
         Dim dlg As New frmExcel(m_SeparatoreElenco)
 
         dlg.ShowDialog(Me)
@@ -147,6 +151,7 @@ Partial Public Class frmDataView
                 Next
             Catch ex As Exception
                 MessageBox.Show(ex.Message, Application.ProductName)
+                ReadOK = False
             End Try
             PublicVar.dsPwd.AcceptChanges()
             PublicVar.UplInCourse = False
@@ -156,7 +161,7 @@ Partial Public Class frmDataView
             PublicVar.XMLPwdPath = "provaPwd.xml"
             PublicVar.FileNamePwd = Path.GetFileName(PublicVar.XMLPwdPath)
             DataGridPwd.CaptionText = PublicVar.FileNamePwd
-            PublicVar.dsPwd.WriteXml(PublicVar.XMLPwdPath)
+            If ReadOK Then PublicVar.dsPwd.WriteXml(PublicVar.XMLPwdPath)
             DataGridPwd.DataSource = PublicVar.dtPwd
             ' Going over MaxPassword only warns; every row stays in the table.
             If PublicVar.dtPwd.Count > PublicVar.MaxPassword Then
@@ -186,6 +191,7 @@ Partial Public Class frmDataView
             Dim b As New SolidBrush(myTab.ForeColor)
             Dim r As Rectangle = e.Bounds
             e.Graphics.DrawString(myTab.Text, myTab.Font, b, r.X, r.Y)
+            b.Dispose()
         End If
     End Sub
 

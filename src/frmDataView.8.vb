@@ -295,6 +295,7 @@ Partial Public Class frmDataView
                         ' All nRecord rows of dtName are scanned, so every occurrence of the
                         ' duplicate is marked, including the first one.
                         For CitazRicercaDupl = 0 To nRecord - 1
+                            If dtName.Rows(CitazRicercaDupl).RowState = DataRowState.Deleted OrElse IsDBNull(dtName.Rows(CitazRicercaDupl)("Utente")) Then Continue For
                             If TestName = dtName.Rows(CitazRicercaDupl)("Utente") Then
                                 dtName.Rows(CitazRicercaDupl).SetColumnError("Utente", "Nome duplicato")
                             End If
@@ -363,6 +364,7 @@ Partial Public Class frmDataView
                             ' Any other SysType, or any other Articolo, always reports the
                             ' duplicate.
                             For CitazRicercaDupl = 0 To nRecord - 1
+                                If dtName.Rows(CitazRicercaDupl).RowState = DataRowState.Deleted OrElse IsDBNull(dtName.Rows(CitazRicercaDupl)("CodiceInd")) Then Continue For
                                 If TestName = dtName.Rows(CitazRicercaDupl)("CodiceInd") Then
                                     If DataRowEl("Codice") = dtName.Rows(CitazRicercaDupl)("Codice") Then
                                         If SysType = 1 Then
@@ -390,6 +392,7 @@ Partial Public Class frmDataView
                             IndexItem = SortedList1.IndexOfKey(TestName)
                             DataGrid1.CurrentRowIndex = SortedList1.GetByIndex(IndexItem)
                             For CitazRicercaDupl = 0 To nRecord - 1
+                                If dtName.Rows(CitazRicercaDupl).RowState = DataRowState.Deleted OrElse IsDBNull(dtName.Rows(CitazRicercaDupl)("CodiceInd")) Then Continue For
                                 If TestName = dtName.Rows(CitazRicercaDupl)("CodiceInd") Then
                                     dtName.Rows(CitazRicercaDupl).SetColumnError("CodiceInd", "Codice Indiretto duplicato")
                                 End If
@@ -492,6 +495,7 @@ Partial Public Class frmDataView
                             DataGrid1.CurrentRowIndex = SortedList1.GetByIndex(IndexItem)
                             'Marcatura di tutte le occorrenze duplicate
                             For CitazRicercaDupl = 0 To nRecord - 1
+                                If dtName.Rows(CitazRicercaDupl).RowState = DataRowState.Deleted OrElse IsDBNull(dtName.Rows(CitazRicercaDupl)("CodiceInd")) Then Continue For
                                 Campo = dtName.Rows(CitazRicercaDupl)("CodiceInd")
                                 While Campo.Length < 5
                                     Campo = "0" & Campo
@@ -548,6 +552,7 @@ Partial Public Class frmDataView
                             DataGrid1.CurrentRowIndex = SortedList1.GetByIndex(IndexItem)
                             'Marcatura di tutte le occorrenze duplicate
                             For CitazRicercaDupl = 0 To nRecord - 1
+                                If dtName.Rows(CitazRicercaDupl).RowState = DataRowState.Deleted OrElse IsDBNull(dtName.Rows(CitazRicercaDupl)("Utente")) Then Continue For
                                 Campo = dtName.Rows(CitazRicercaDupl)("Utente")
                                 Campo = Campo.PadRight(MaxCaratteri) & " " & dtName.Rows(CitazRicercaDupl)("BridetiaKey")
                                 If TestNameImm = Campo Then

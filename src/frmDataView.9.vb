@@ -172,6 +172,7 @@ Partial Public Class frmDataView
                     ' Moves the grid to the index stored for the first occurrence of the code.
                     DataGridPwd.CurrentRowIndex = CInt(ListOfKey.GetByIndex(k))
                     For o As Integer = 0 To dtPwd.Count - 1
+                        If dtPwd.Rows(o).RowState = DataRowState.Deleted OrElse IsDBNull(dtPwd.Rows(o).Item("Codice")) Then Continue For
                         If strZeri1 = dtPwd.Rows(o).Item("Codice") Then
                             dtPwd.Rows(o).SetColumnError("Codice", "Password Duplicata")
                         End If
@@ -246,6 +247,8 @@ Partial Public Class frmDataView
     End Sub
 
     Private Sub RbCh14InsCodeMess_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RbCh14InsCodeMess.CheckedChanged
+        ' Unchecking raises this too; it then leaves the limits and the text to the other radio.
+        If Not RbCh14InsCodeMess.Checked Then Exit Sub
         MaxLenFirstRow_InsCodeMsg = 10
         MaxLenSecondRow_InsCodeMsg = 10
         MaxLen_InsCodeMsg = 20
@@ -263,6 +266,8 @@ Partial Public Class frmDataView
     End Sub
 
     Private Sub RbCh14ScrollNamesMess_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RbCh14ScrollNamesMess.CheckedChanged
+        ' Unchecking raises this too; it then leaves the limits and the text to the other radio.
+        If Not RbCh14ScrollNamesMess.Checked Then Exit Sub
         MaxLenFirstRow_ScrollNamesMsg = 7
         MaxLenSecondRow_ScrollNamesMsg = 7
         MaxLen_ScrollNamesMsg = 14
@@ -279,6 +284,8 @@ Partial Public Class frmDataView
     End Sub
 
     Private Sub RbCh14FindNamesMess_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RbCh14FindNamesMess.CheckedChanged
+        ' Unchecking raises this too; it then leaves the limits and the text to the other radio.
+        If Not RbCh14FindNamesMess.Checked Then Exit Sub
         MaxLenFirstRow_FindNamesMsg = 7
         MaxLenSecondRow_FindNamesMsg = 7
         MaxLen_FindNamesMsg = 14

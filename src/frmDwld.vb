@@ -18,6 +18,8 @@ Public Class frmDwld
             If Me.CheckComm = Nothing Then Exit Sub
 
             If Not EraseRubr Then
+                ' WaitAnswer closed the port if the module asked to be erased and the answer was No.
+                If Not CommPort.IsOpen Then Exit Sub
                 If GestNames Then
                     'dwnl database
                     If Me.SendDatasetRows = Nothing Then Exit Sub
@@ -955,7 +957,7 @@ Public Class frmDwld
             AdjName = AdjName + _
                       Space(MaxCaratteri - Len(AdjName))
         Else
-            Name = Strings.Left(Name, MaxCaratteri)
+            AdjName = Strings.Left(AdjName, MaxCaratteri)
         End If
     End Function
 

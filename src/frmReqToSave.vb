@@ -23,12 +23,14 @@ Public Class frmReqToSave
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         If GestNames Then
-            ' Path-too-long and unsupported-path errors are ignored here; the condition below then
-            ' decides whether to ask for a file.
+            ' A list with no file yet is not written here. A path too long or unsupported is
+            ' replaced by the marker, so the condition below asks for a file.
             Try
-                dsName.WriteXml(XMLPath)
+                If XMLPath <> "NotAValidPath" Then dsName.WriteXml(XMLPath)
             Catch pathEx As PathTooLongException
+                XMLPath = "NotAValidPath"
             Catch notSupEx As NotSupportedException
+                XMLPath = "NotAValidPath"
             End Try
 
             ' The "NotAValidPath" marker, or changes with AddDataset set, make the user pick a
@@ -60,9 +62,11 @@ Public Class frmReqToSave
             End If
         ElseIf GestPasswords Then
             Try
-                dsPwd.WriteXml(XMLPwdPath)
+                If XMLPwdPath <> "NotAValidPath" Then dsPwd.WriteXml(XMLPwdPath)
             Catch pathEx As PathTooLongException
+                XMLPwdPath = "NotAValidPath"
             Catch notSupEx As NotSupportedException
+                XMLPwdPath = "NotAValidPath"
             End Try
 
             ' Unlike the names branch, dsChanged is not checked here.
@@ -113,13 +117,13 @@ Public Class frmReqToSave
     ''' </summary>
     Private Sub SaveFileDlg2_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDlg2.FileOk
         If GestNames Then
-            dsName.AcceptChanges()
             XMLPath = SaveFileDlg2.FileName
             dsName.WriteXml(XMLPath)
+            dsName.AcceptChanges()
         ElseIf GestPasswords Then
-            dsPwd.AcceptChanges()
             XMLPwdPath = SaveFileDlg2.FileName
             dsPwd.WriteXml(XMLPwdPath)
+            dsPwd.AcceptChanges()
         End If
         ExitFlag = True
     End Sub

@@ -69,8 +69,9 @@ Partial Public Class frmSet
             ViewCorrectBoxSimplebus()
             ' SelectedIndex is -1 while the combo has no items, for example when the designer's
             ' RdBtn3.Checked = True raises this handler inside InitializeComponent. CByte(-1)
-            ' would throw OverflowException, so Articolo is only read from a real selection.
-            If Me.ComboBoxSimple.SelectedIndex <> -1 Then
+            ' would throw OverflowException, so Articolo is only read from a real selection, and
+            ' only while the checked mode shows ComboBoxSimple.
+            If Me.ComboBoxSimple.Enabled And Me.ComboBoxSimple.SelectedIndex <> -1 Then
                 PublicVar.Articolo = CByte(ComboBoxSimple.SelectedIndex)
             End If
             ' Articles 0, 5 and 6 need no extra message and any other article shows Text103. The
@@ -235,9 +236,9 @@ Partial Public Class frmSet
         Label2.Text = PublicVar.Text9(PublicVar.Language)
         Label4.Text = PublicVar.Text1(PublicVar.Language)
 
-        ' FileName is reset on each language change, even after a file was picked with RdBtn5.
-        ' XMLPath keeps the chosen path.
-        PublicVar.FileName = PublicVar.Text68(PublicVar.Language)
+        ' FileName takes the new language's text of a new list; a file picked with RdBtn5 keeps
+        ' its name, as XMLPath keeps its path.
+        If PublicVar.XMLPath = "NotAValidPath" Then PublicVar.FileName = PublicVar.Text68(PublicVar.Language)
         PublicVar.FileNamePwd = PublicVar.Text68(PublicVar.Language)
 
 
@@ -248,8 +249,10 @@ Partial Public Class frmSet
         'the respective frames will be visible and enabled
         If RdBtn0.Checked = True Then
             PublicVar.SysType = 0
-            ' Switching to Comelbus leaves SysMode as the last radio wrote it. 4 Digit and 6 Digit
-            ' write 0 and 1 only when their own check state changes.
+            ' SysMode may still hold a Simplebus mode, so the checked 4 Digit or 6 Digit radio is
+            ' replayed here.
+            If RadioButton1.Checked Then PublicVar.SysMode = 0
+            If RadioButton2.Checked Then PublicVar.SysMode = 1
             GroupBox1.Visible = False
             GroupBox1.Enabled = False
             GroupBox2.Visible = True
@@ -385,10 +388,14 @@ Partial Public Class frmSet
 
     ''' <summary>
     ''' SysMode values written by the addressing helpers are Standard 0, IndNome 1, Ind 2,
-    ''' CodIndAlfaNumNome 3, CodIndAlfaNum 4, ImmotecInd 5 and StandardImmotec 6.
+    ''' CodIndAlfaNumNome 3, CodIndAlfaNum 4, ImmotecInd 5 and StandardImmotec 6. Each helper
+    ''' starts from article 0, the first item of every article combo, because a combo already at
+    ''' index 0 raises no SelectedIndexChanged.
     ''' </summary>
     Private Sub RdBtnSbCodIndAlfaNum_Checked_True()
         PublicVar.SysMode = 4
+        PublicVar.Articolo = 0
+        Label6.Text = ""
         ' Alphanumeric codes use the same combo on Simplebus and Simplebus TOP, unlike the
         ' Standard and Ind modes.
         If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
@@ -412,6 +419,8 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbIndNome_Checked_True()
         PublicVar.SysMode = 1
+        PublicVar.Articolo = 0
+        Label6.Text = ""
         If PublicVar.SysType = 1 Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
@@ -445,6 +454,8 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbCodIndAlfaNumNome_Checked_True()
         PublicVar.SysMode = 3
+        PublicVar.Articolo = 0
+        Label6.Text = ""
         If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
             ComboBoxCodAlfanum.Visible = True
             ComboBoxCodAlfanum.Enabled = True
@@ -464,6 +475,8 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbImmotec_Checked_True()
         PublicVar.SysMode = 6
+        PublicVar.Articolo = 0
+        Label6.Text = ""
         If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
 
             ComboBoxCodAlfanum.Visible = False
@@ -484,6 +497,8 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbImmotecInd_Checked_True()
         PublicVar.SysMode = 5
+        PublicVar.Articolo = 0
+        Label6.Text = ""
         If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
 
             ComboBoxCodAlfanum.Visible = False
@@ -505,6 +520,8 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbStandard_Checked_True()
         PublicVar.SysMode = 0
+        PublicVar.Articolo = 0
+        Label6.Text = ""
         If PublicVar.SysType = 1 Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
@@ -538,6 +555,8 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbInd_Checked_True()
         PublicVar.SysMode = 2
+        PublicVar.Articolo = 0
+        Label6.Text = ""
         If PublicVar.SysType = 1 Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False

@@ -78,23 +78,43 @@ Public Class ListTests
                                 Finally
                                     ClickToolBar(view.ToolBar1, 10)
                                 End Try
+                                Dim asked = False
+                                Answer(Of frmReqToSave)(Sub(f)
+                                                            asked = True
+                                                            f.btnNo.PerformClick()
+                                                        End Sub)
+                                Dim broken = TempFile("broken", ".xml")
+                                IO.File.WriteAllText(broken, "<DSTypedNames><Name><Utente>X</Utente>")
+                                AnswerFile(broken)
+                                ClickToolBar(view.ToolBar1, 0)
+                                Assert.True(asked)
+                                Assert.Single(Messages)
+                                Assert.False(PublicVar.LoadingFile)
                             End Sub)
     End Sub
 
     <Fact>
     Public Sub DoubleClickInTheTreeOpensTheList()
         Dim file = StartTests.WriteList("NERI;4", "GIALLI;5")
+        Dim broken = TempFile("broken", ".xml")
+        IO.File.WriteAllText(broken, "<DSTypedNames><Name><Utente>X</Utente>")
         WithView("ROSSI;1", Sub(view)
-                                Dim node = view.TreeView.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "/")
-                                For Each part In file.Split("/"c).Where(Function(p) p <> "")
-                                    node.Expand()
-                                    node = node.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = part)
-                                Next
-                                view.TreeView.SelectedNode = node
-                                GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view.TreeView, New Object() {EventArgs.Empty})
-                                Pump(100)
+                                Dim open = Sub(path As String)
+                                               Dim node = view.TreeView.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "/")
+                                               For Each part In path.Split("/"c).Where(Function(p) p <> "")
+                                                   node.Expand()
+                                                   node = node.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = part)
+                                               Next
+                                               view.TreeView.SelectedNode = node
+                                               GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(view.TreeView, New Object() {EventArgs.Empty})
+                                               Pump(100)
+                                           End Sub
+                                open(file)
                                 Assert.Equal(New String() {"NERI", "GIALLI"}, Column("Utente"))
                                 Assert.Equal(file, PublicVar.XMLPath.Replace("\", "/"))
+                                open(broken)
+                                Assert.Single(Messages)
+                                Assert.False(PublicVar.LoadingFile)
                             End Sub)
     End Sub
 
@@ -130,6 +150,7 @@ Public Class ListTests
     <InlineData(1, "ROSSI;1;12A", 0, "CodiceInd", "Codice errato", "126")>
     <InlineData(1, "ROSSI;1;123|BIANCHI;2;123", 1, "CodiceInd", "Codice Indiretto duplicato", "126")>
     <InlineData(6, "ROSSI;1;;;3", 0, "BridetiaKey", "Chiave Bridetia errata", "126")>
+    <InlineData(5, "VERDI;3;;;1|ROSSI;1;123;;1|BIANCHI;2;123;;1", 2, "CodiceInd", "Codice duplicato", "124")>
     Public Sub VerifyMarksTheFaultyCell(ByVal mode As Integer, ByVal rows As String, ByVal row As Integer, ByVal field As String, ByVal mark As String, ByVal message As String)
         WithView(rows, Sub(view)
                            view.BtnVerifica.PerformClick()
@@ -177,6 +198,22 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub SavePromptAsksForAFileWhenThePathCannotBeWritten()
+        Dim second = StartTests.WriteList("BLU;6")
+        Dim other = TempFile("saved", ".xml")
+        WithView("ROSSI;1", Sub(view)
+                                PublicVar.XMLPath = IO.Path.Combine(IO.Path.GetDirectoryName(PublicVar.XMLPath), New String("a"c, 300) & ".xml")
+                                PublicVar.dtName.Rows(0)("Utente") = "NERI"
+                                Answer(Of frmReqToSave)(Sub(f) f.btnOk.PerformClick())
+                                AnswerFile(other)
+                                AnswerFile(second)
+                                ClickToolBar(view.ToolBar1, 0)
+                                Assert.Contains("<Utente>NERI</Utente>", IO.File.ReadAllText(other))
+                                Assert.Equal(New String() {"BLU"}, Column("Utente"))
+                            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CancelOnTheSavePromptKeepsTheListFromUpload()
         WithView("ROSSI;1", Sub(view)
                                 PublicVar.dtName.Rows(0)("Utente") = "NERI"
@@ -215,9 +252,14 @@ Public Class ListTests
     Public Sub ImportRefusesAMissingOrNonCsvFile()
         Dim text = TempFile("list", ".txt")
         IO.File.WriteAllText(text, "A;1")
+        Dim uneven = TempFile("list", ".csv")
+        IO.File.WriteAllText(uneven, "A;1" & vbCrLf & "B;2;3" & vbCrLf)
+        Dim beside = StartTests.WriteList("ROSSI;1")
+        IO.File.Move(beside, IO.Path.ChangeExtension(uneven, ".xml"))
         WithView("ROSSI;1", Sub(view)
                                 Answer(Of frmExcel)(Sub(f)
-                                                        f.TxtBoxFileName.Text = "/nowhere/list.csv"
+                                                        Click(f.TxtBoxFileName, 5, 5)
+                                                        Type(f.TxtBoxFileName, "/nowhere/list.csv")
                                                         f.btnOk.PerformClick()
                                                         f.TxtBoxFileName.Text = text
                                                         f.btnOk.PerformClick()
@@ -227,8 +269,20 @@ Public Class ListTests
                                 Pump(100)
                                 Dim missing = PublicVar.Text138(PublicVar.Language)
                                 Dim notCsv = PublicVar.Text137(PublicVar.Language)
-                                Assert.Equal(New String() {missing, missing, notCsv, notCsv}, Messages.ToArray())
+                                Assert.Equal(New String() {missing, notCsv}, Messages.ToArray())
                                 Assert.Equal(New String() {"ROSSI"}, Column("Utente"))
+                                ' A row longer than the first stops the read, and the XML beside the CSV stays.
+                                Messages.Clear()
+                                Answer(Of frmExcel)(Sub(f)
+                                                        f.TxtBoxFileName.Text = uneven
+                                                        f.rbPuntoVirgola.Checked = True
+                                                        f.CBScartaPrimaRiga.Checked = False
+                                                        f.btnOk.PerformClick()
+                                                    End Sub)
+                                view.BtnImportExcel.PerformClick()
+                                Pump(100)
+                                Assert.Single(Messages)
+                                Assert.Contains("<Utente>ROSSI</Utente>", IO.File.ReadAllText(IO.Path.ChangeExtension(uneven, ".xml")))
                             End Sub)
     End Sub
 

@@ -25,6 +25,13 @@ Public Class MainWindowTests
                      Assert.Equal(0, PublicVar.SysMode)
                      Assert.Equal(0, PublicVar.Articolo)
                      Assert.Empty(Messages)
+                     ' Cancel after another bus was clicked keeps the bus of the settings.
+                     Answer(Of frmConfig)(Sub(f)
+                                              f.RadioBtnSbTop.Checked = True
+                                              f.BtnAnnulla.PerformClick()
+                                          End Sub)
+                     ClickToolBar(view.ToolBar1, 5)
+                     Assert.Equal(1, PublicVar.SysType)
                  End Sub)
     End Sub
 

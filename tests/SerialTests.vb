@@ -87,6 +87,7 @@ Public Class SerialTests
     <InlineData("top", 6, 16, "ROSSI;1;;10;1|BIANCHI;2;;20;2|VERDI;3;;30;1", "BIANCHI;2;;20;2|ROSSI;1;;10;1|VERDI;3;;30;1")>
     <InlineData("comelbus", 0, 18, "ROSSI;1001|BIANCHI;1002|VERDI;1003", "BIANCHI;1002;;0;|ROSSI;1001;;0;|VERDI;1003;;0;")>
     <InlineData("comelbus", 1, 18, "ROSSI;1001;;11|BIANCHI;1002;;12|VERDI;1003;;13", "BIANCHI;1002;;12;|ROSSI;1001;;11;|VERDI;1003;;13;")>
+    <InlineData("simplebus", 0, 18, "ABCDEFGHIJKLMNOPQRST;1|BIANCHI;2", "ABCDEFGHIJKLMNOPQR;1;;0;|BIANCHI;2;;0;")>
     Public Sub DownloadNamesReachTheModuleFieldByField(ByVal system As String, ByVal mode As Integer, ByVal width As Integer, ByVal list As String, ByVal expected As String)
         WithModule(system, mode, Sub(device)
                                      Download(StartTests.WriteList(list.Split("|"c)), Choice(system, mode))
@@ -105,6 +106,17 @@ Public Class SerialTests
                                        Assert.Equal(PublicVar.Text88(PublicVar.Language), Messages.First())
                                        Assert.Equal(PublicVar.Text41(PublicVar.Language), Messages.Last())
                                        Assert.Equal(New String() {"BIANCHI;2;;0;", "ROSSI;1;;0;", "VERDI;3;;0;"}, Rows(device))
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NoToTheEraseQuestionLeavesTheModuleAsItWas()
+        WithModule("simplebus", 0, Sub(device)
+                                       device.Names.Add(New DirectoryModule.Entry With {.Name = "OLD", .Code = 9})
+                                       device.Save()
+                                       Download(StartTests.WriteList("ROSSI;1"), Nothing, Sub(view) AnswerMessage(DialogResult.No))
+                                       Assert.Equal(New String() {PublicVar.Text88(PublicVar.Language)}, Messages.ToArray())
+                                       Assert.Equal(New String() {"OLD;9;;0;"}, Rows(device))
                                    End Sub)
     End Sub
 

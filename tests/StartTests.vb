@@ -110,6 +110,34 @@ Public Class StartTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' After a switch of calling mode or system, the article is the one the shown combo gives and
+    ''' the Comelbus mode the one its radio shows.
+    ''' </summary>
+    <Fact>
+    Public Sub ArticleAndModeFollowTheShownChoiceAfterASwitch()
+        Run(Sub()
+                Reset()
+                Dim setForm As New frmSet()
+                Try
+                    setForm.Show()
+                    Pump()
+                    setForm.CboBox1.SelectedIndex = 2
+                    setForm.ComboBoxSimple.SelectedIndex = 3
+                    setForm.RdBtnSbStandardImmotec.Checked = True
+                    Assert.Equal(0, PublicVar.Articolo)
+                    setForm.ComboBoxSbImmotec.SelectedIndex = 1
+                    setForm.RdBtn0.Checked = True
+                    Assert.Equal(0, PublicVar.SysMode)
+                    setForm.RdBtn3.Checked = True
+                    Assert.Equal(0, setForm.ComboBoxSbImmotec.SelectedIndex)
+                    Assert.Equal(New Integer() {1, 6, 0}, New Integer() {PublicVar.SysType, PublicVar.SysMode, PublicVar.Articolo})
+                Finally
+                    CloseAll()
+                End Try
+            End Sub)
+    End Sub
+
     ''' <summary>The system, calling mode and article chosen on frmSet, as the main window takes them.</summary>
     <Theory>
     <InlineData("top", 1, 4, 2, 1, 5, 3500, 20)>
