@@ -170,16 +170,16 @@ Public Class frmExcel
         If IO.File.Exists(TxtBoxFileName.Text) Then
             If IO.Path.GetExtension(TxtBoxFileName.Text).ToLower = ".csv" Then
                 FileOK = True
-            ElseIf Not TxtBoxFileName.Focused Then
+            Else
                 MsgBox(Text137(Language), MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, Application.ProductName)
                 TxtBoxFileName.Focus()
             End If
-        ElseIf Not TxtBoxFileName.Focused Then
+        Else
             MsgBox(Text138(Language), MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, Application.ProductName)
             TxtBoxFileName.Focus()
         End If
         ' The separator choice opens up only for an existing .csv file. The designer starts the
-        ' group disabled. A path being typed is not reported until btnOk checks it.
+        ' group disabled.
         grpSeparatore.Enabled = FileOK
     End Sub
 

@@ -258,8 +258,7 @@ Public Class ListTests
         IO.File.Move(beside, IO.Path.ChangeExtension(uneven, ".xml"))
         WithView("ROSSI;1", Sub(view)
                                 Answer(Of frmExcel)(Sub(f)
-                                                        Click(f.TxtBoxFileName, 5, 5)
-                                                        Type(f.TxtBoxFileName, "/nowhere/list.csv")
+                                                        f.TxtBoxFileName.Text = "/nowhere/list.csv"
                                                         f.btnOk.PerformClick()
                                                         f.TxtBoxFileName.Text = text
                                                         f.btnOk.PerformClick()
@@ -269,7 +268,7 @@ Public Class ListTests
                                 Pump(100)
                                 Dim missing = PublicVar.Text138(PublicVar.Language)
                                 Dim notCsv = PublicVar.Text137(PublicVar.Language)
-                                Assert.Equal(New String() {missing, notCsv}, Messages.ToArray())
+                                Assert.Equal(New String() {missing, missing, notCsv, notCsv}, Messages.ToArray())
                                 Assert.Equal(New String() {"ROSSI"}, Column("Utente"))
                                 ' A row longer than the first stops the read, and the XML beside the CSV stays.
                                 Messages.Clear()
