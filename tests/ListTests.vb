@@ -272,14 +272,7 @@ Public Class ListTests
                                 Assert.Equal(New String() {"ROSSI"}, Column("Utente"))
                                 ' A row longer than the first stops the read, and the XML beside the CSV stays.
                                 Messages.Clear()
-                                Answer(Of frmExcel)(Sub(f)
-                                                        f.TxtBoxFileName.Text = uneven
-                                                        f.rbPuntoVirgola.Checked = True
-                                                        f.CBScartaPrimaRiga.Checked = False
-                                                        f.btnOk.PerformClick()
-                                                    End Sub)
-                                view.BtnImportExcel.PerformClick()
-                                Pump(100)
+                                MainWindowTests.ImportCsv(view, uneven, Function(f) f.rbPuntoVirgola, False)
                                 Assert.Single(Messages)
                                 Assert.Contains("<Utente>ROSSI</Utente>", IO.File.ReadAllText(IO.Path.ChangeExtension(uneven, ".xml")))
                             End Sub)

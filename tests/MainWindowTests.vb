@@ -105,7 +105,7 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>Imports csv through Import CSV: the separator's button, name and code columns 1 and 2.</summary>
-    Private Shared Sub ImportCsv(ByVal view As frmDataView, ByVal csv As String, ByVal separator As Func(Of frmExcel, RadioButton), ByVal skipFirstLine As Boolean)
+    Friend Shared Sub ImportCsv(ByVal view As frmDataView, ByVal csv As String, ByVal separator As Func(Of frmExcel, RadioButton), ByVal skipFirstLine As Boolean)
         Answer(Of frmExcel)(Sub(f)
                                 f.TxtBoxFileName.Text = csv
                                 separator(f).Checked = True
