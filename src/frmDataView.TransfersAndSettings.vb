@@ -4,7 +4,6 @@ Imports System.ComponentModel
 Imports System.Net.Mail
 Imports System.Runtime.InteropServices
 Imports System.Management
-Imports _1249.FileHandlingClass
 
 
 Partial Public Class frmDataView
