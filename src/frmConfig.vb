@@ -58,9 +58,9 @@ Public Class frmConfig
 
         If RadioBtnSimpl.Checked Or RadioBtnSbTop.Checked Then
             If RadioBtnSimpl.Checked Then
-                PublicVar.SysType = 1
+                PublicVar.SysType = SIMPLEBUS
             Else
-                PublicVar.SysType = 2
+                PublicVar.SysType = SIMPLEBUS_TOP
             End If
             ' SysMode codes do not follow the radio layout. Standard=0, IndNome=1, Ind=2,
             ' CodIndAlfaNumNome=3, CodIndAlfaNum=4, BridetiaInd=5, StandardBridetia=6. If no mode
@@ -183,7 +183,7 @@ Public Class frmConfig
                 End If
             End If
         Else
-            PublicVar.SysType = 0
+            PublicVar.SysType = COMELBUS
             PublicVar.Articolo = ComboBoxComel.SelectedIndex
             ' "4 Digit" stores 0. Anything else, including neither radio checked, stores 1.
             If RadioButton1.Checked Then
@@ -387,7 +387,7 @@ Public Class frmConfig
         ' the matching model combo and resets it to index 0. Only after that does the saved
         ' Articolo get written into the combo. Reordering these steps would show the wrong combo
         ' or lose the saved model.
-        If PublicVar.SysType = 1 Then
+        If PublicVar.SysType = SIMPLEBUS Then
             RadioBtnSimpl.Checked = True : RadioBtnSbTop.Checked = False : RadioBtnComelbus.Checked = False
             If PublicVar.SysMode = 0 Then
                 RdBtnSbStandard.Checked = True
@@ -439,7 +439,7 @@ Public Class frmConfig
                     Case 6 : ComboBoxSbBridetia.SelectedIndex = 2
                 End Select
             End If
-        ElseIf PublicVar.SysType = 2 Then
+        ElseIf PublicVar.SysType = SIMPLEBUS_TOP Then
             RadioBtnSbTop.Checked = True : RadioBtnSimpl.Checked = False : RadioBtnComelbus.Checked = False
             If PublicVar.SysMode = 0 Then
                 RdBtnSbStandard.Checked = True
@@ -592,7 +592,7 @@ Public Class frmConfig
     ''' </summary>
     Private Sub RadioBtnSimpl_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioBtnSimpl.CheckedChanged
         If RadioBtnSimpl.Checked Then
-            PublicVar.SysType = 1
+            PublicVar.SysType = SIMPLEBUS
             GroupBox4.Visible = False
             GroupBox4.Enabled = False
             GroupBox2.Visible = True
@@ -610,7 +610,7 @@ Public Class frmConfig
     ''' </summary>
     Private Sub RadioBtnComelbus_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioBtnComelbus.CheckedChanged
         If RadioBtnComelbus.Checked Then
-            PublicVar.SysType = 0
+            PublicVar.SysType = COMELBUS
             GroupBox2.Visible = False
             GroupBox2.Enabled = False
             GroupBox4.Visible = True
@@ -634,7 +634,7 @@ Public Class frmConfig
     ''' </summary>
     Private Sub RadioBtnSbTop_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioBtnSbTop.CheckedChanged
         If RadioBtnSbTop.Checked Then
-            PublicVar.SysType = 2
+            PublicVar.SysType = SIMPLEBUS_TOP
             GroupBox4.Visible = False
             GroupBox4.Enabled = False
             GroupBox2.Visible = True
@@ -716,7 +716,7 @@ Public Class frmConfig
     ''' each time, and the Count guard avoids a throw on an empty list.
     ''' </summary>
     Private Sub RdBtnSbCodIndAlfaNum_Checked_True()
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             ComboBoxCodAlfanum.Visible = True
             ComboBoxCodAlfanum.Enabled = True
             If ComboBoxCodAlfanum.Items.Count > 0 Then ComboBoxCodAlfanum.SelectedIndex = 0
@@ -738,7 +738,7 @@ Public Class frmConfig
     ''' selection resets to index 0.
     ''' </summary>
     Private Sub RdBtnSbIndNome_Checked_True()
-        If PublicVar.SysType = 1 Then
+        If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
 
@@ -768,7 +768,7 @@ Public Class frmConfig
     End Sub
 
     Private Sub RdBtnSbCodIndAlfaNumNome_Checked_True()
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             ComboBoxCodAlfanum.Visible = True
             ComboBoxCodAlfanum.Enabled = True
             If ComboBoxCodAlfanum.Items.Count > 0 Then ComboBoxCodAlfanum.SelectedIndex = 0
@@ -788,7 +788,7 @@ Public Class frmConfig
     ''' Both Bridetia modes share ComboBoxSbBridetia and the same index table in btnOK.
     ''' </summary>
     Private Sub RdBtnSbBridetia_Checked_True()
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
 
@@ -805,7 +805,7 @@ Public Class frmConfig
     End Sub
 
     Private Sub RdBtnSbBridetiaInd_Checked_True()
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
 
@@ -826,7 +826,7 @@ Public Class frmConfig
     ''' otherwise.
     ''' </summary>
     Private Sub RdBtnSbStandard_Checked_True()
-        If PublicVar.SysType = 1 Then
+        If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
 
@@ -856,7 +856,7 @@ Public Class frmConfig
     End Sub
 
     Private Sub RdBtnSbInd_Checked_True()
-        If PublicVar.SysType = 1 Then
+        If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
 

@@ -5,7 +5,7 @@ Partial Public Class frmDataView
         Dim SearchString As String
         Dim I1 As Integer
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             SearchString = CampoNomeGridTextBox.Text
             I1 = InStr(SearchString, Chr(13) & Chr(10))
 
@@ -49,7 +49,7 @@ Partial Public Class frmDataView
         Dim SearchString As String
         Dim I1 As Integer
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             SearchString = CampoNomeGridTextBox.Text
             I1 = InStr(SearchString, Chr(13) & Chr(10))
 
@@ -136,7 +136,7 @@ Partial Public Class frmDataView
         ' SysMode decides which stages run. PlotArticolo gates the Codice check, NameIndArticolo
         ' the Plot check, CodeArticolo the Utente check, NameArticolo the CodiceInd check, and
         ' CodeIndArticolo the BridetiaKey uniqueness check.
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'I Master hanno solo il nome
             Select Case SysMode
                 Case 0
@@ -159,7 +159,7 @@ Partial Public Class frmDataView
             End Select
 
             PlotArticolo = True
-            If SysType = 2 Then
+            If SysType = SIMPLEBUS_TOP Then
                 NameIndArticolo = True
             End If
         Else 'ASTRO
@@ -186,7 +186,7 @@ Partial Public Class frmDataView
                     ColCampo = False
                     DataRowEl.SetColumnError("Codice", "Codice mancante")
                 Else
-                    If SysType = 1 Or SysType = 2 Then
+                    If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
                         If DataRowEl("Codice") > 240 Then
                             ColCampo = False
                             DataRowEl.SetColumnError("Codice", "Codice errato")
@@ -195,7 +195,7 @@ Partial Public Class frmDataView
                             ' so marks left by an earlier run are reset here.
                             DataRowEl.ClearErrors()
                         End If
-                    ElseIf SysType = 0 Then
+                    ElseIf SysType = COMELBUS Then
                         If DataRowEl("Codice") > 9999 Then
                             ColCampo = False
                             DataRowEl.SetColumnError("Codice", "Codice errato")
@@ -210,9 +210,9 @@ Partial Public Class frmDataView
 
             If ColCampo = False Then
                 DataGrid1.Refresh()
-                If SysType = 1 Or SysType = 2 Then
+                If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
                     MsgBox(Text82(Language), MsgBoxStyle.Information, Application.ProductName)
-                ElseIf SysType = 0 Then
+                ElseIf SysType = COMELBUS Then
                     MsgBox(Text100(Language), MsgBoxStyle.Information, Application.ProductName)
                 End If
                 CheckNameEntries = ColCampo
@@ -228,14 +228,14 @@ Partial Public Class frmDataView
                     ColCampo = False
                     DataRowEl.SetColumnError("Plot", "Plot mancante")
                 Else
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         If DataRowEl("Plot") > 500 Then
                             ColCampo = False
                             DataRowEl.SetColumnError("Plot", "Codice errato")
                         Else
                             DataRowEl.ClearErrors()
                         End If
-                    ElseIf SysType = 0 Then
+                    ElseIf SysType = COMELBUS Then
                         If DataRowEl("Plot") > 99 Then
                             ColCampo = False
                             DataRowEl.SetColumnError("Plot", "Codice errato")
@@ -250,9 +250,9 @@ Partial Public Class frmDataView
 
             If ColCampo = False Then
                 DataGrid1.Refresh()
-                If SysType = 1 Or SysType = 2 Then
+                If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
                     MsgBox(Text161(Language), MsgBoxStyle.Information, Application.ProductName)
-                ElseIf SysType = 0 Then
+                ElseIf SysType = COMELBUS Then
                     MsgBox(Text101(Language), MsgBoxStyle.Information, Application.ProductName)
                 End If
                 CheckNameEntries = ColCampo
@@ -367,9 +367,9 @@ Partial Public Class frmDataView
                                 If dtName.Rows(CitazRicercaDupl).RowState = DataRowState.Deleted OrElse IsDBNull(dtName.Rows(CitazRicercaDupl)("CodiceInd")) Then Continue For
                                 If TestName = dtName.Rows(CitazRicercaDupl)("CodiceInd") Then
                                     If DataRowEl("Codice") = dtName.Rows(CitazRicercaDupl)("Codice") Then
-                                        If SysType = 1 Then
+                                        If SysType = SIMPLEBUS Then
                                             CarattValido = False
-                                        ElseIf SysType = 2 Then
+                                        ElseIf SysType = SIMPLEBUS_TOP Then
                                             If DataRowEl("Plot") = dtName.Rows(CitazRicercaDupl)("Plot") Then
                                                 CarattValido = False
                                             Else

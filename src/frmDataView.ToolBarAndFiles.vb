@@ -215,8 +215,8 @@ Partial Public Class frmDataView
 
         ' DoubleLine is true for Articolo 0, 5 or 6 on SysType 1 or 2, and for Articolo 0 on
         ' SysType 0. The SysType 0 branch below sets it again with the same result.
-        If (PublicVar.Articolo = 0 Or PublicVar.Articolo = 5 Or PublicVar.Articolo = 6) And (PublicVar.SysType = 1 Or PublicVar.SysType = 2) _
-        Or (PublicVar.Articolo = 0 And PublicVar.SysType = 0) Then
+        If (PublicVar.Articolo = 0 Or PublicVar.Articolo = 5 Or PublicVar.Articolo = 6) And (PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP) _
+        Or (PublicVar.Articolo = 0 And PublicVar.SysType = COMELBUS) Then
             PublicVar.DoubleLine = True
         Else
             PublicVar.DoubleLine = False
@@ -229,7 +229,7 @@ Partial Public Class frmDataView
 
         ' MaxCodice and MaxPlot are 240 and 500 for SysType 1 and 2. SysType 0 raises MaxCodice to
         ' 9999.
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             PublicVar.MaxCodice = 240 ' Indice massimo num. cod.
             PublicVar.MaxPlot = 500 ' Indice massimo num. plot.
             If PublicVar.Articolo = 0 Then
@@ -270,7 +270,7 @@ Partial Public Class frmDataView
             If PublicVar.SysMode = 5 Or PublicVar.SysMode = 6 Then
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 6 Then PublicVar.MaxCaratteri = 18 Else PublicVar.MaxCaratteri = 16
             End If
-        ElseIf PublicVar.SysType = 0 Then
+        ElseIf PublicVar.SysType = COMELBUS Then
             PublicVar.MaxCodice = 9999 ' Indice massimo num. cod.
             PublicVar.MaxPlot = 500 'Indice massimo num. plot.
             If PublicVar.Articolo = 0 Then
@@ -419,7 +419,7 @@ Partial Public Class frmDataView
             .Width = 155
             ' Upper-casing and length limits on the name cell apply only to SysType 1 and 2.
             ' SysType 0 names are left unrestricted here.
-            If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+            If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
                 .TextBox.CharacterCasing = CharacterCasing.Upper
                 .TextBox.AutoSize = True
                 .TextBox.WordWrap = False
@@ -443,7 +443,7 @@ Partial Public Class frmDataView
             .MappingName = "Codice"
             .Alignment = HorizontalAlignment.Center
             .Width = 75
-            If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+            If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
                 ' The numeric code is limited to 3 characters and CodiceInd to 6, only on SysType
                 ' 1 and 2.
                 .TextBox.MaxLength = 3
@@ -458,7 +458,7 @@ Partial Public Class frmDataView
             .MappingName = "CodiceInd"
             .Alignment = HorizontalAlignment.Center
             .Width = 120
-            If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+            If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
                 .TextBox.MaxLength = 6
                 .TextBox.CharacterCasing = CharacterCasing.Upper
             End If
@@ -471,7 +471,7 @@ Partial Public Class frmDataView
             .MappingName = "Plot"
             .Alignment = HorizontalAlignment.Center
             .Width = 75
-            If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+            If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
                 .TextBox.MaxLength = 3
                 .TextBox.CharacterCasing = CharacterCasing.Upper
             End If
@@ -481,7 +481,7 @@ Partial Public Class frmDataView
         ' SysType 1 plus Plot. SysMode 2 and 4 drop the name column, and 5 and 6 add BridetiaKey.
         ' SysType 0 shows Plot only in SysMode 1. Any other SysMode adds no columns.
         Select Case PublicVar.SysType
-            Case 1 'Min
+            Case SIMPLEBUS 'Min
                 Select Case PublicVar.SysMode
                     Case 0
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, CodiceNumTextBoxColumn})
@@ -494,7 +494,7 @@ Partial Public Class frmDataView
                     Case 6
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, CodiceNumTextBoxColumn, CodiceTextBoxColumn})
                 End Select
-            Case 2 'Lap
+            Case SIMPLEBUS_TOP 'Lap
                 Select Case PublicVar.SysMode
                     Case 0
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn})
@@ -507,7 +507,7 @@ Partial Public Class frmDataView
                     Case 6
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn, CodiceTextBoxColumn})
                 End Select
-            Case 0 '1249
+            Case COMELBUS '1249
                 If PublicVar.SysMode = 1 Then
                     GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn})
                 Else

@@ -439,14 +439,14 @@ Partial Public Class frmDataView
         MaxChPwd = 0
         ' Two-line mode is used for models 0, 5 and 6 on system types 1 and 2, and for model 0 on
         ' system type 0.
-        If (((Articolo = 0 Or Articolo = 5 Or Articolo = 6) And (SysType = 1 Or SysType = 2)) Or (Articolo = 0 And SysType = 0)) Then
+        If (((Articolo = 0 Or Articolo = 5 Or Articolo = 6) And (SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP)) Or (Articolo = 0 And SysType = COMELBUS)) Then
             DoubleLine = True
         Else
             DoubleLine = False
         End If
         ' For any SysType other than 0, 1 or 2, the name limits and upload buttons keep their
         ' previous values.
-        If (SysType = 1 Or SysType = 2) Then
+        If (SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP) Then
             MaxCodice = 240
             MaxPlot = 500
             If (Articolo = 0) Then
@@ -515,7 +515,7 @@ Partial Public Class frmDataView
 
             Me.Text = Text92(Language) + " - " + ComboSimplebus(Articolo) + " - COM" + COMPort.ToString
 
-        ElseIf (SysType = 0) Then
+        ElseIf (SysType = COMELBUS) Then
             MaxCodice = 9999
             MaxPlot = 500
             ' On system type 0, only model 0 allows upload.

@@ -383,7 +383,7 @@ Partial Public Class frmDataView
 
         Try
 
-            If SysType = 1 Or SysType = 2 Then  ' Main case
+            If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then  ' Main case
 
                 Select Case SysMode
 
@@ -481,7 +481,7 @@ Partial Public Class frmDataView
 
                 'Common Parameters
 
-                If SysType = 2 Then
+                If SysType = SIMPLEBUS_TOP Then
 
                     dtName.PlotColumn.Unique = False
                     dtName.PlotColumn.AllowDBNull = False

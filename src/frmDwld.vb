@@ -140,7 +140,7 @@ Public Class frmDwld
         Me.Label2.Text = Text38(Language)
         Threading.Thread.Sleep(100)
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             If MultiDownload Then  'memorizzati su piu porte
                 strInd = Hex(Ind232)
@@ -189,7 +189,7 @@ Public Class frmDwld
         End Try
 
         'verifica del saluto di inizio collegamento
-        If SysType = 0 And MultiDownload Then
+        If SysType = COMELBUS And MultiDownload Then
             SendString(ETX)  'invio del carattere di fine comunicazione
             Threading.Thread.Sleep(1000)
         End If
@@ -478,7 +478,7 @@ Public Class frmDwld
         strBufferTx = ""
         strUtente = ""
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             Select Case SysMode
                 Case 1
@@ -488,7 +488,7 @@ Public Class frmDwld
                     strCodiceInd = AdjCodeInd(drv("CodiceInd"))
                     strRecord = CMD_NOME
 
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         strPlot = AdjPlotSbTop(drv("Plot"))
                     Else
                         strPlot = ""
@@ -504,7 +504,7 @@ Public Class frmDwld
                     Dim strPlot As String
                     strCodiceInd = AdjCodeInd(drv("CodiceInd"))
                     strRecord = CMD_NoNOME
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         strPlot = AdjPlotSbTop(drv("Plot"))
                     Else
                         strPlot = ""
@@ -517,7 +517,7 @@ Public Class frmDwld
                     Dim strCodice As String = AdjCode(drv("Codice"))
                     Dim strPlot As String
                     strRecord = CMD_NOME
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         strPlot = AdjPlotSbTop(drv("Plot"))
                         strBufferTx = STX + strRecord + strCodice + strUtente + _
                                 "000000" + strPlot + _
@@ -534,7 +534,7 @@ Public Class frmDwld
                     strCodiceInd = AdjCodeIndAlfaNum(CStr(drv("CodiceInd")).ToUpper)
                     Dim strPlot As String
                     strRecord = CMD_NOME
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         strPlot = AdjPlotSbTop(drv("Plot"))
                     Else
                         strPlot = ""
@@ -548,7 +548,7 @@ Public Class frmDwld
                     strCodiceInd = AdjCodeIndAlfaNum(CStr(drv("CodiceInd")).ToUpper)
                     Dim strPlot As String
                     strRecord = CMD_NoNOME
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         strPlot = AdjPlotSbTop(drv("Plot"))
                     Else
                         strPlot = ""
@@ -565,7 +565,7 @@ Public Class frmDwld
                     Dim bridetiaKey As String = Mid(drv("BridetiaKey"), 1, 1)
                     Dim strPlot As String
                     strRecord = CMD_NOME
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         strPlot = AdjPlotSbTop(drv("Plot"))
                     Else
                         strPlot = ""
@@ -579,7 +579,7 @@ Public Class frmDwld
                     Dim bridetiaKey As String = GetChar(drv("BridetiaKey"), 1)
                     Dim strPlot As String
                     strRecord = CMD_NOME
-                    If SysType = 2 Then
+                    If SysType = SIMPLEBUS_TOP Then
                         strPlot = AdjPlotSbTop(drv("Plot"))
                         strBufferTx = STX + strRecord + strCodice + Strings.Left(strUtente, MaxCaratteri) + " " + _
                                bridetiaKey + "000000" + strPlot + _
@@ -622,7 +622,7 @@ Public Class frmDwld
 
         strBufferTx = ""
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             strCodice = AdjPassword(drv("Codice"))
 
@@ -639,7 +639,7 @@ Public Class frmDwld
 
         strBufferTx = ""
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             Dim nPos As Integer = WelcomeMsgStr.IndexOf(vbCrLf)
             Dim Str, st As String
@@ -680,7 +680,7 @@ Public Class frmDwld
 
         strBufferTx = ""
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             Dim nPos As Integer = InsertCodeMsgStr.IndexOf(vbCrLf)
             Dim st As String
@@ -731,7 +731,7 @@ Public Class frmDwld
 
         strBufferTx = ""
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             Dim nPos As Integer = ScrollNamesMsgStr.IndexOf(vbCrLf)
             Dim st As String
@@ -781,7 +781,7 @@ Public Class frmDwld
 
         strBufferTx = ""
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             Dim nPos As Integer = FindNameMsgStr.IndexOf(vbCrLf)
             Dim st As String
@@ -1016,7 +1016,7 @@ Public Class frmDwld
             strInd = "00"
         End If
 
-        If SysType = 1 Or SysType = 2 Then
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             strInd = strInd + "0"
         Else
 
@@ -1077,7 +1077,7 @@ Public Class frmDwld
 
         DoInitRubrica = Nothing
 
-        If SysType = 1 Or SysType = 2 Then  'nuova versione
+        If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then  'nuova versione
 
             If Articolo = PRODOTTO.dalneza Or Articolo = PRODOTTO.canbera1 Or Articolo = PRODOTTO.novarese Or Articolo = PRODOTTO.bridetia Then
                 CommPort.Timeout = 90000  'impostazione del timeout di ricezione
@@ -1101,7 +1101,7 @@ Public Class frmDwld
                 strInd = "00"
             End If
 
-            If SysType = 1 Or SysType = 2 Then
+            If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
                 strInd = strInd + "0"
             Else
                 strInd = "0" + strInd
@@ -1142,7 +1142,7 @@ Public Class frmDwld
                     strInd = "00"
                 End If
 
-                If SysType = 1 Or SysType = 2 Then
+                If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
                     strInd = strInd + "0"
                 Else
                     strInd = "0" + strInd
@@ -1198,7 +1198,7 @@ Public Class frmDwld
                 strInd = "00"
             End If
 
-            If SysType = 1 Or SysType = 2 Then
+            If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
                 strInd = strInd + "0"
             Else
                 strInd = "0" + strInd
@@ -1324,9 +1324,9 @@ Public Class frmDwld
                 If CommPort.InputStream(1) = Asc(CMD_ChSTAND) Or CommPort.InputStream(1) = Asc(CMD_ChSTAND_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
-                        SysType = 1
+                        SysType = SIMPLEBUS
                     Else
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                     End If
                     SysMode = 0
                     nByteRx = 24
@@ -1335,9 +1335,9 @@ Public Class frmDwld
                 ElseIf CommPort.InputStream(1) = Asc(CMD_ChCodIndNOME) Or CommPort.InputStream(1) = Asc(CMD_ChCodIndNOME_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
-                        SysType = 1
+                        SysType = SIMPLEBUS
                     Else
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                     End If
                     SysMode = 1
                     nByteRx = 30
@@ -1346,9 +1346,9 @@ Public Class frmDwld
                 ElseIf CommPort.InputStream(1) = Asc(CMD_ChCodIndNoNOME) Or CommPort.InputStream(1) = Asc(CMD_ChCodIndNoNOME_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
-                        SysType = 1
+                        SysType = SIMPLEBUS
                     Else
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                     End If
                     SysMode = 2
                     nByteRx = 30
@@ -1357,9 +1357,9 @@ Public Class frmDwld
                 ElseIf CommPort.InputStream(1) = Asc(CMD_ChCodIndAlfanumNOME) Or CommPort.InputStream(1) = Asc(CMD_ChCodIndAlfanumNOME_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
-                        SysType = 1
+                        SysType = SIMPLEBUS
                     Else
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                     End If
                     SysMode = 3
                     nByteRx = 30
@@ -1368,9 +1368,9 @@ Public Class frmDwld
                 ElseIf CommPort.InputStream(1) = Asc(CMD_ChCodIndAlfanumNoNOME) Or CommPort.InputStream(1) = Asc(CMD_ChCodIndAlfanumNoNOME_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
-                        SysType = 1
+                        SysType = SIMPLEBUS
                     Else
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                     End If
                     SysMode = 4
                     nByteRx = 30
@@ -1379,9 +1379,9 @@ Public Class frmDwld
                 ElseIf CommPort.InputStream(1) = Asc(CMD_ChCodIndImmotec) Or CommPort.InputStream(1) = Asc(CMD_ChCodIndImmotec_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
-                        SysType = 1
+                        SysType = SIMPLEBUS
                     Else
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                     End If
                     SysMode = 5
                     nByteRx = 30
@@ -1389,22 +1389,22 @@ Public Class frmDwld
                 ElseIf CommPort.InputStream(1) = Asc(CMD_ChStandardImmotec) Or CommPort.InputStream(1) = Asc(CMD_ChStandardImmotec_Top) Then
 
                     If CommPort.InputStream(1) < Asc(CMD_ChSTAND_Top) Then
-                        SysType = 1
+                        SysType = SIMPLEBUS
                     Else
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                     End If
                     SysMode = 6
                     nByteRx = 30
                     WaitCfg = True
 
                 ElseIf CommPort.InputStream(1) = Asc(CMD_Ch4DIGIT) Then
-                    SysType = 0
+                    SysType = COMELBUS
                     SysMode = 0
                     nByteRx = 27
                     WaitCfg = True
 
                 ElseIf CommPort.InputStream(1) = Asc(CMD_Ch6DIGIT) Then
-                    SysType = 0
+                    SysType = COMELBUS
                     SysMode = 1
                     nByteRx = 27
                     WaitCfg = True

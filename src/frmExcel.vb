@@ -122,10 +122,10 @@ Public Class frmExcel
             CbColCampoNome.SelectedIndex = 1 'A
             ' For any SysType other than 1 or 2, the direct and plot combos stay at SelectedIndex
             ' -1, with nothing selected.
-            If SysType = 1 Then
+            If SysType = SIMPLEBUS Then
                 CbColCodDiretto.SelectedIndex = 2
                 CbColCodPlot.SelectedIndex = 0
-            ElseIf SysType = 2 Then
+            ElseIf SysType = SIMPLEBUS_TOP Then
                 CbColCodDiretto.SelectedIndex = 3
                 CbColCodPlot.SelectedIndex = 2
             End If

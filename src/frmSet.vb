@@ -52,7 +52,7 @@ Partial Public Class frmSet
             ' SysType must be set before ViewCorrectBoxSimplebus, because every _Checked_True
             ' helper branches on it to pick the article combo: 1 shows ComboBoxSimple, 2 shows
             ' ComboBoxSbTop for the Standard and Ind modes.
-            PublicVar.SysType = 1
+            PublicVar.SysType = SIMPLEBUS
             ' GroupBox1 and GroupBox2 sit at the same place on the form, and all five article
             ' combos share one spot too. Each bus handler must leave only the box for its own bus
             ' visible.
@@ -248,7 +248,7 @@ Partial Public Class frmSet
         'if the radio button respective to the comelbus system is selected
         'the respective frames will be visible and enabled
         If RdBtn0.Checked = True Then
-            PublicVar.SysType = 0
+            PublicVar.SysType = COMELBUS
             ' SysMode may still hold a Simplebus mode, so the checked 4 Digit or 6 Digit radio is
             ' replayed here.
             If RadioButton1.Checked Then PublicVar.SysMode = 0
@@ -398,7 +398,7 @@ Partial Public Class frmSet
         Label6.Text = ""
         ' Alphanumeric codes use the same combo on Simplebus and Simplebus TOP, unlike the
         ' Standard and Ind modes.
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             ComboBoxCodAlfanum.Visible = True
             ComboBoxCodAlfanum.Enabled = True
             ' Setting SelectedIndex to 0 raises SelectedIndexChanged, and so rewrites Articolo,
@@ -421,7 +421,7 @@ Partial Public Class frmSet
         PublicVar.SysMode = 1
         PublicVar.Articolo = 0
         Label6.Text = ""
-        If PublicVar.SysType = 1 Then
+        If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
             ComboBoxSbImmotec.Visible = False
@@ -456,7 +456,7 @@ Partial Public Class frmSet
         PublicVar.SysMode = 3
         PublicVar.Articolo = 0
         Label6.Text = ""
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             ComboBoxCodAlfanum.Visible = True
             ComboBoxCodAlfanum.Enabled = True
             If ComboBoxCodAlfanum.Items.Count > 0 Then
@@ -477,7 +477,7 @@ Partial Public Class frmSet
         PublicVar.SysMode = 6
         PublicVar.Articolo = 0
         Label6.Text = ""
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
 
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
@@ -499,7 +499,7 @@ Partial Public Class frmSet
         PublicVar.SysMode = 5
         PublicVar.Articolo = 0
         Label6.Text = ""
-        If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+        If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
 
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
@@ -522,7 +522,7 @@ Partial Public Class frmSet
         PublicVar.SysMode = 0
         PublicVar.Articolo = 0
         Label6.Text = ""
-        If PublicVar.SysType = 1 Then
+        If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
             ComboBoxSbImmotec.Visible = False
@@ -557,7 +557,7 @@ Partial Public Class frmSet
         PublicVar.SysMode = 2
         PublicVar.Articolo = 0
         Label6.Text = ""
-        If PublicVar.SysType = 1 Then
+        If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
             ComboBoxCodAlfanum.Enabled = False
             ComboBoxSbImmotec.Visible = False
@@ -619,7 +619,7 @@ Partial Public Class frmSet
 
     Private Sub RadioSbTop_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioSbTop.CheckedChanged
         If RadioSbTop.Checked = True Then
-            PublicVar.SysType = 2
+            PublicVar.SysType = SIMPLEBUS_TOP
             GroupBox2.Visible = False
             GroupBox2.Enabled = False
             GroupBox1.Visible = True

@@ -86,7 +86,7 @@ Public Class frmUpl
          IndStr = "00"
       End If
 
-      If PublicVar.SysType = 1 Or PublicVar.SysType = 2 Then
+      If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
          IndStr = IndStr & "0"
       Else
          IndStr = "0" & IndStr & "000"
@@ -122,7 +122,7 @@ Public Class frmUpl
          CommPort.Timeout = 2000
       End If
 
-      If SysType = 0 And MultiDownload = True Then
+      If SysType = COMELBUS And MultiDownload = True Then
          SendString(Chr(3))
          Thread.Sleep(1000)
       End If
@@ -194,7 +194,7 @@ Public Class frmUpl
                   Select Case frmBuffer(1)
 
                      Case Asc(CMD_ChSTAND)
-                        SysType = 1
+                        SysType = SIMPLEBUS
                         SysMode = 0
                         nByteRx = 6 + MaxCaratteri
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -210,7 +210,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndNOME)
-                        SysType = 1
+                        SysType = SIMPLEBUS
                         SysMode = 1
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -226,7 +226,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndNoNOME)
-                        SysType = 1
+                        SysType = SIMPLEBUS
                         SysMode = 2
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -242,7 +242,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndAlfanumNOME)
-                        SysType = 1
+                        SysType = SIMPLEBUS
                         SysMode = 3
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -258,7 +258,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndAlfanumNoNOME)
-                        SysType = 1
+                        SysType = SIMPLEBUS
                         SysMode = 4
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -274,7 +274,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndImmotec)
-                        SysType = 1
+                        SysType = SIMPLEBUS
                         SysMode = 5
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
@@ -296,7 +296,7 @@ Public Class frmUpl
 
 
                      Case Asc(CMD_ChStandardImmotec)
-                        SysType = 1
+                        SysType = SIMPLEBUS
                         SysMode = 6
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
@@ -317,7 +317,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChSTAND_Top)
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                         SysMode = 0
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -333,7 +333,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndNOME_Top)
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                         SysMode = 1
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -349,7 +349,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndNoNOME_Top)
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                         SysMode = 2
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -365,7 +365,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndAlfanumNOME_Top)
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                         SysMode = 3
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -381,7 +381,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndAlfanumNoNOME_Top)
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                         SysMode = 4
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
@@ -397,7 +397,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChCodIndImmotec_Top)
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                         SysMode = 5
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
@@ -418,7 +418,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_ChStandardImmotec_Top)
-                        SysType = 2
+                        SysType = SIMPLEBUS_TOP
                         SysMode = 6
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
@@ -440,7 +440,7 @@ Public Class frmUpl
 
 
                      Case Asc(CMD_Ch4DIGIT)
-                        SysType = 0
+                        SysType = COMELBUS
                         SysMode = 0
                         nByteRx = 27
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -455,7 +455,7 @@ Public Class frmUpl
                         End If
 
                      Case Asc(CMD_Ch6DIGIT)
-                        SysType = 0
+                        SysType = COMELBUS
                         SysMode = 1
                         nByteRx = 27
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -753,7 +753,7 @@ endloop1:
          Return 1
       Else
          Select Case PublicVar.SysType
-            Case 1 'STAND
+            Case SIMPLEBUS 'STAND
                Select Case PublicVar.SysMode
                   Case 0 'STAND
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
@@ -791,7 +791,7 @@ endloop1:
                   Case Else
                      DecodeNameString = 2
                End Select
-            Case 2 'Top
+            Case SIMPLEBUS_TOP 'Top
                Select Case PublicVar.SysMode
                   Case 0 'STAND
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
@@ -836,7 +836,7 @@ endloop1:
                   Case Else
                      DecodeNameString = 2
                End Select
-            Case 0 'Horizon
+            Case COMELBUS 'Horizon
                Select Case PublicVar.SysMode
                   Case 0 'STAND
                      dr2("Utente") = Trim(Mid$(Record, 9, MaxCaratteri))
@@ -856,7 +856,7 @@ endloop1:
             For n = 0 To Len(dr2("Utente")) - 1
 
                Select Case PublicVar.SysType
-                  Case 0
+                  Case COMELBUS
                      Select Case frmBuffer(8 + n)
                         Case &HE1
                            CaratteriAlfabeto = ChrW(&HDF)
