@@ -66,43 +66,43 @@ Public Class frmConfig
             ' CodIndAlfaNumNome=3, CodIndAlfaNum=4, BridetiaInd=5, StandardBridetia=6. If no mode
             ' radio is checked, SysMode keeps its previous value.
             If RdBtnSbStandard.Checked Then
-                PublicVar.SysMode = 0
+                PublicVar.SysMode = STANDARD
             ElseIf RdBtnSbInd.Checked Then
-                PublicVar.SysMode = 2
+                PublicVar.SysMode = CODICE_INDNoNome
             ElseIf RdBtnSbIndNome.Checked Then
-                PublicVar.SysMode = 1
+                PublicVar.SysMode = CODICE_INDNome
             ElseIf RdBtnSbCodIndAlfaNum.Checked Then
-                PublicVar.SysMode = 4
+                PublicVar.SysMode = CODICE_INDNoNomeAlfaNum
             ElseIf RdBtnSbCodIndAlfaNumNome.Checked Then
-                PublicVar.SysMode = 3
+                PublicVar.SysMode = CODICE_INDNomeAlfaNum
             ElseIf RdBtnSbStandardBridetia.Checked Then
-                PublicVar.SysMode = 6
+                PublicVar.SysMode = CODICE_StandardImmotec
             ElseIf RdBtnSbBridetiaInd.Checked Then
-                PublicVar.SysMode = 5
+                PublicVar.SysMode = CODICE_INDNomeImmotec
             End If
 
             If RadioBtnSimpl.Checked Then
                 ' Modes 0-2 store the ComboBoxSimple index as is, so -1 is stored if nothing is
                 ' selected. LoadSettings writes it straight back as SelectedIndex.
-                If PublicVar.SysMode = 0 Then
+                If PublicVar.SysMode = STANDARD Then
                     PublicVar.Articolo = ComboBoxSimple.SelectedIndex()
-                ElseIf PublicVar.SysMode = 1 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNome Then
                     PublicVar.Articolo = ComboBoxSimple.SelectedIndex()
-                ElseIf PublicVar.SysMode = 2 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNoNome Then
                     PublicVar.Articolo = ComboBoxSimple.SelectedIndex()
-                ElseIf PublicVar.SysMode = 3 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNomeAlfaNum Then
                     ' Alphanumeric modes: index 0 gives 0 and index 1 gives 5. Any other index,
                     ' including -1, leaves the previous Articolo.
                     Select Case ComboBoxCodAlfanum.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 5
                     End Select
-                ElseIf PublicVar.SysMode = 4 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                     Select Case ComboBoxCodAlfanum.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 5
                     End Select
-                ElseIf PublicVar.SysMode = 5 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                     ' Combo for both modes 5 and 6: index 0, 1 and 2 give 0, 5 and 6. Example:
                     ' index 2 gives 6.
                     Select Case ComboBoxSbBridetia.SelectedIndex
@@ -110,7 +110,7 @@ Public Class frmConfig
                         Case 1 : PublicVar.Articolo = 5
                         Case 2 : PublicVar.Articolo = 6
                     End Select
-                ElseIf PublicVar.SysMode = 6 Then
+                ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                     Select Case ComboBoxSbBridetia.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 5
@@ -122,7 +122,7 @@ Public Class frmConfig
                 ' gives n + 1, so value 1 is never produced. Example: index 4 gives 5.
                 ' LoadSettings holds the inverse table, and the two must change together. An index
                 ' outside 0-7 leaves Articolo unchanged.
-                If PublicVar.SysMode = 0 Then
+                If PublicVar.SysMode = STANDARD Then
                     Select Case ComboBoxSbTop.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 2
@@ -134,7 +134,7 @@ Public Class frmConfig
                         Case 7 : PublicVar.Articolo = 8
                     End Select
 
-                ElseIf PublicVar.SysMode = 1 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNome Then
                     Select Case ComboBoxSbTop.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 2
@@ -146,7 +146,7 @@ Public Class frmConfig
                         Case 7 : PublicVar.Articolo = 8
                     End Select
 
-                ElseIf PublicVar.SysMode = 2 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNoNome Then
                     Select Case ComboBoxSbTop.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 2
@@ -157,24 +157,24 @@ Public Class frmConfig
                         Case 6 : PublicVar.Articolo = 7
                         Case 7 : PublicVar.Articolo = 8
                     End Select
-                ElseIf PublicVar.SysMode = 3 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNomeAlfaNum Then
                     Select Case ComboBoxCodAlfanum.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 5
                     End Select
-                ElseIf PublicVar.SysMode = 4 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                     Select Case ComboBoxCodAlfanum.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 5
                     End Select
 
-                ElseIf PublicVar.SysMode = 5 Then
+                ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                     Select Case ComboBoxSbBridetia.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 5
                         Case 2 : PublicVar.Articolo = 6
                     End Select
-                ElseIf PublicVar.SysMode = 6 Then
+                ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                     Select Case ComboBoxSbBridetia.SelectedIndex
                         Case 0 : PublicVar.Articolo = 0
                         Case 1 : PublicVar.Articolo = 5
@@ -187,9 +187,9 @@ Public Class frmConfig
             PublicVar.Articolo = ComboBoxComel.SelectedIndex
             ' "4 Digit" stores 0. Anything else, including neither radio checked, stores 1.
             If RadioButton1.Checked Then
-                PublicVar.SysMode = 0
+                PublicVar.SysMode = CODICE_4DIGIT
             Else
-                PublicVar.SysMode = 1
+                PublicVar.SysMode = CODICE_6DIGIT
             End If
         End If
         If ChkBoxCancNomi.Checked Then
@@ -389,24 +389,24 @@ Public Class frmConfig
         ' or lose the saved model.
         If PublicVar.SysType = SIMPLEBUS Then
             RadioBtnSimpl.Checked = True : RadioBtnSbTop.Checked = False : RadioBtnComelbus.Checked = False
-            If PublicVar.SysMode = 0 Then
+            If PublicVar.SysMode = STANDARD Then
                 RdBtnSbStandard.Checked = True
                 ChkBoxCancNomi.Enabled = True
                 ' Articolo must be -1 or a valid index into ComboSimplebus. A ComboBox throws on
                 ' any other index.
                 ComboBoxSimple.SelectedIndex = PublicVar.Articolo
-            ElseIf PublicVar.SysMode = 1 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNome Then
                 RdBtnSbIndNome.Checked = True
                 ' For modes other than standard, the upload checkbox is enabled only for Articolo
                 ' 0, 5 or 6. In TOP modes 2-4 only 0 or 5 enable it. This runs only at load, so
                 ' later mode or model changes leave it as set here.
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 ComboBoxSimple.SelectedIndex = PublicVar.Articolo
-            ElseIf PublicVar.SysMode = 2 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNoNome Then
                 RdBtnSbInd.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 ComboBoxSimple.SelectedIndex = PublicVar.Articolo
-            ElseIf PublicVar.SysMode = 3 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNumNome.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
@@ -415,14 +415,14 @@ Public Class frmConfig
                     Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
                     Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
-            ElseIf PublicVar.SysMode = 4 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNum.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
                     Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
                     Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
-            ElseIf PublicVar.SysMode = 5 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                 RdBtnSbBridetiaInd.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
@@ -430,7 +430,7 @@ Public Class frmConfig
                     Case 5 : ComboBoxSbBridetia.SelectedIndex = 1
                     Case 6 : ComboBoxSbBridetia.SelectedIndex = 2
                 End Select
-            ElseIf PublicVar.SysMode = 6 Then
+            ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                 RdBtnSbStandardBridetia.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
@@ -441,7 +441,7 @@ Public Class frmConfig
             End If
         ElseIf PublicVar.SysType = SIMPLEBUS_TOP Then
             RadioBtnSbTop.Checked = True : RadioBtnSimpl.Checked = False : RadioBtnComelbus.Checked = False
-            If PublicVar.SysMode = 0 Then
+            If PublicVar.SysMode = STANDARD Then
                 RdBtnSbStandard.Checked = True
                 ChkBoxCancNomi.Enabled = True
                 Select Case PublicVar.Articolo
@@ -454,7 +454,7 @@ Public Class frmConfig
                     Case 7 : ComboBoxSbTop.SelectedIndex = 6
                     Case 8 : ComboBoxSbTop.SelectedIndex = 7
                 End Select
-            ElseIf PublicVar.SysMode = 1 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNome Then
                 RdBtnSbIndNome.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
@@ -467,7 +467,7 @@ Public Class frmConfig
                     Case 7 : ComboBoxSbTop.SelectedIndex = 6
                     Case 8 : ComboBoxSbTop.SelectedIndex = 7
                 End Select
-            ElseIf PublicVar.SysMode = 2 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNoNome Then
                 RdBtnSbInd.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
@@ -480,21 +480,21 @@ Public Class frmConfig
                     Case 7 : ComboBoxSbTop.SelectedIndex = 6
                     Case 8 : ComboBoxSbTop.SelectedIndex = 7
                 End Select
-            ElseIf PublicVar.SysMode = 3 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNumNome.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
                     Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
                     Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
-            ElseIf PublicVar.SysMode = 4 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNum.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
                     Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
                     Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
-            ElseIf PublicVar.SysMode = 5 Then
+            ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                 RdBtnSbBridetiaInd.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
@@ -502,7 +502,7 @@ Public Class frmConfig
                     Case 5 : ComboBoxSbBridetia.SelectedIndex = 1
                     Case 6 : ComboBoxSbBridetia.SelectedIndex = 2
                 End Select
-            ElseIf PublicVar.SysMode = 6 Then
+            ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                 RdBtnSbStandardBridetia.Checked = True
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
@@ -516,7 +516,7 @@ Public Class frmConfig
             ' and any other value selects "4 Digit".
             RadioBtnComelbus.Checked = True : RadioBtnSbTop.Checked = False : RadioBtnSimpl.Checked = False
             ComboBoxComel.SelectedIndex = PublicVar.Articolo
-            If PublicVar.SysMode = 1 Then
+            If PublicVar.SysMode = CODICE_6DIGIT Then
                 RadioButton2.Checked = True : RadioButton1.Checked = False
             Else
                 RadioButton1.Checked = True : RadioButton2.Checked = False

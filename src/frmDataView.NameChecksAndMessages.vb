@@ -139,20 +139,20 @@ Partial Public Class frmDataView
         If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'I Master hanno solo il nome
             Select Case SysMode
-                Case 0
+                Case STANDARD
                     CodeArticolo = True
                     NameArticolo = False
-                Case 1, 3
+                Case CODICE_INDNome, CODICE_INDNomeAlfaNum
                     CodeArticolo = True
                     NameArticolo = True
-                Case 2, 4
+                Case CODICE_INDNoNome, CODICE_INDNoNomeAlfaNum
                     CodeArticolo = False
                     NameArticolo = True
-                Case 5
+                Case CODICE_INDNomeImmotec
                     CodeArticolo = True
                     NameArticolo = False
                     CodeIndArticolo = True
-                Case 6
+                Case CODICE_StandardImmotec
                     CodeArticolo = False
                     NameArticolo = False
                     CodeIndArticolo = True
@@ -165,7 +165,7 @@ Partial Public Class frmDataView
         Else 'ASTRO
 
             'Impostazione articoli da testare
-            If SysMode = 1 Then 'Pannello non diabetico
+            If SysMode = CODICE_6DIGIT Then 'Pannello non diabetico
                 CodeArticolo = True
                 NameArticolo = False
             Else
@@ -406,7 +406,7 @@ Partial Public Class frmDataView
                     ' In SysMode 3 and 4 only Articolo 5 is checked, and only for uppercase
                     ' hexadecimal digits. Other Articolo values pass any character. All other
                     ' modes accept decimal digits only.
-                    If SysMode = 3 Or SysMode = 4 Then
+                    If SysMode = CODICE_INDNomeAlfaNum Or SysMode = CODICE_INDNoNomeAlfaNum Then
                         'Controllo caratteri validi
                         If Articolo = 5 Then
                             For BkSpace = 0 To TestName.Length - 1
@@ -428,14 +428,14 @@ Partial Public Class frmDataView
                     End If
 
                     If ColCampo Then
-                        If SysMode = 1 Or SysMode = 2 Or SysMode = 3 Or SysMode = 4 Then
+                        If SysMode = CODICE_INDNome Or SysMode = CODICE_INDNoNome Or SysMode = CODICE_INDNomeAlfaNum Or SysMode = CODICE_INDNoNomeAlfaNum Then
                             ' Indirect codes longer than 6 characters are rejected in SysMode 1 to
                             ' 4.
                             If TestName.Length > 6 Then
                                 ColCampo = False
                                 DataRowEl.SetColumnError("CodiceInd", "Codice errato")
                             End If
-                        ElseIf SysMode = 5 Then
+                        ElseIf SysMode = CODICE_INDNomeImmotec Then
                             If TestName.Length > 5 Then
                                 ColCampo = False
                                 DataRowEl.SetColumnError("CodiceInd", "Codice errato")
@@ -470,7 +470,7 @@ Partial Public Class frmDataView
 
             SortedList1.Clear()
 
-            If SysMode = 5 Then
+            If SysMode = CODICE_INDNomeImmotec Then
                 For Each DataRowEl In DataRows
                     If Not IsDBNull(DataRowEl("CodiceInd")) And (Not IsDBNull(DataRowEl("BridetiaKey"))) Then
 
@@ -530,7 +530,7 @@ Partial Public Class frmDataView
                     End If
                     DupName += 1
                 Next
-            ElseIf SysMode = 6 Then
+            ElseIf SysMode = CODICE_StandardImmotec Then
                 For Each DataRowEl In DataRows
 
                     If Not IsDBNull(DataRowEl("Utente")) And (Not IsDBNull(DataRowEl("BridetiaKey"))) Then

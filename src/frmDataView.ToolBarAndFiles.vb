@@ -87,7 +87,7 @@ Partial Public Class frmDataView
                 Case 9
                     ' SysMode 2 and 4 have no name column in the grid layout, so sorting is not
                     ' offered for them.
-                    If PublicVar.SysMode <> 2 And PublicVar.SysMode <> 4 Then DatasetSort()
+                    If PublicVar.SysMode <> CODICE_INDNoNome And PublicVar.SysMode <> CODICE_INDNoNomeAlfaNum Then DatasetSort()
                     Exit Select
 
                 Case 10
@@ -267,7 +267,7 @@ Partial Public Class frmDataView
             ' Runs after the Articolo table on purpose: SysMode 5 and 6 narrow the name field, so
             ' Articolo 5 or 6 drops from 20 to 18 characters and every other model gets 16. Moving
             ' it above the table would let the table overwrite it.
-            If PublicVar.SysMode = 5 Or PublicVar.SysMode = 6 Then
+            If PublicVar.SysMode = CODICE_INDNomeImmotec Or PublicVar.SysMode = CODICE_StandardImmotec Then
                 If PublicVar.Articolo = 5 Or PublicVar.Articolo = 6 Then PublicVar.MaxCaratteri = 18 Else PublicVar.MaxCaratteri = 16
             End If
         ElseIf PublicVar.SysType = COMELBUS Then
@@ -483,32 +483,32 @@ Partial Public Class frmDataView
         Select Case PublicVar.SysType
             Case SIMPLEBUS 'Min
                 Select Case PublicVar.SysMode
-                    Case 0
+                    Case STANDARD
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, CodiceNumTextBoxColumn})
-                    Case 1, 3
+                    Case CODICE_INDNome, CODICE_INDNomeAlfaNum
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, CodiceNumTextBoxColumn, CodiceIndTextBoxColumn})
-                    Case 2, 4
+                    Case CODICE_INDNoNome, CODICE_INDNoNomeAlfaNum
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {CodiceNumTextBoxColumn, CodiceIndTextBoxColumn})
-                    Case 5
+                    Case CODICE_INDNomeImmotec
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, CodiceNumTextBoxColumn, CodiceIndTextBoxColumn, CodiceTextBoxColumn})
-                    Case 6
+                    Case CODICE_StandardImmotec
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, CodiceNumTextBoxColumn, CodiceTextBoxColumn})
                 End Select
             Case SIMPLEBUS_TOP 'Lap
                 Select Case PublicVar.SysMode
-                    Case 0
+                    Case STANDARD
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn})
-                    Case 1, 3
+                    Case CODICE_INDNome, CODICE_INDNomeAlfaNum
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn, CodiceIndTextBoxColumn})
-                    Case 2, 4
+                    Case CODICE_INDNoNome, CODICE_INDNoNomeAlfaNum
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {PlotTextBoxColumn, CodiceNumTextBoxColumn, CodiceIndTextBoxColumn})
-                    Case 5
+                    Case CODICE_INDNomeImmotec
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn, CodiceIndTextBoxColumn, CodiceTextBoxColumn})
-                    Case 6
+                    Case CODICE_StandardImmotec
                         GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn, CodiceTextBoxColumn})
                 End Select
             Case COMELBUS '1249
-                If PublicVar.SysMode = 1 Then
+                If PublicVar.SysMode = CODICE_6DIGIT Then
                     GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, PlotTextBoxColumn, CodiceNumTextBoxColumn})
                 Else
                     GridTableStyle1.GridColumnStyles.AddRange(New DataGridColumnStyle() {UtenteTextBoxColumn, CodiceNumTextBoxColumn})

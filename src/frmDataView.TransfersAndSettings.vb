@@ -484,7 +484,7 @@ Partial Public Class frmDataView
 
             ' SysMode 5 or 6 overrides the character limit picked above: 18 for models 5 and 6, 16
             ' for all others.
-            If SysMode = 5 Or SysMode = 6 Then
+            If SysMode = CODICE_INDNomeImmotec Or SysMode = CODICE_StandardImmotec Then
                 If Articolo = 5 Or Articolo = 6 Then
                     MaxCaratteri = 18
                 Else

@@ -387,7 +387,7 @@ Partial Public Class frmDataView
 
                 Select Case SysMode
 
-                    Case 0 'Utente unico con sistema di aggiornamento Gruppi 
+                    Case STANDARD 'Utente unico con sistema di aggiornamento Gruppi 
                         dtName.UtenteColumn.Unique = True
                         dtName.UtenteColumn.AllowDBNull = False
                         dtName.CodiceIndColumn.Unique = False
@@ -396,7 +396,7 @@ Partial Public Class frmDataView
                         dtName.CodiceColumn.Unique = False
                         SetColumnProperty = True
 
-                    Case 1, 3 'Utente unico 
+                    Case CODICE_INDNome, CODICE_INDNomeAlfaNum 'Utente unico 
 
                         dtName.UtenteColumn.Unique = True
                         dtName.UtenteColumn.AllowDBNull = False
@@ -415,7 +415,7 @@ Partial Public Class frmDataView
                         SetColumnProperty = True
 
 
-                    Case 2, 4 ' gruppo
+                    Case CODICE_INDNoNome, CODICE_INDNoNomeAlfaNum ' gruppo
 
                         dtName.UtenteColumn.Unique = False
                         dtName.UtenteColumn.AllowDBNull = True
@@ -433,7 +433,7 @@ Partial Public Class frmDataView
                         SetColumnProperty = True
 
 
-                    Case 5 ' 5 . Attachment (Bridetia modality)
+                    Case CODICE_INDNomeImmotec ' 5 . Attachment (Bridetia modality)
 
                         dtName.UtenteColumn.Unique = True
                         dtName.UtenteColumn.AllowDBNull = False
@@ -455,7 +455,7 @@ Partial Public Class frmDataView
 
                         SetColumnProperty = True
 
-                    Case 6 'Delega (Bridetia modality)
+                    Case CODICE_StandardImmotec 'Delega (Bridetia modality)
                         dtName.UtenteColumn.Unique = False
                         dtName.UtenteColumn.AllowDBNull = False
 
@@ -492,7 +492,7 @@ Partial Public Class frmDataView
                     dtName.PlotColumn.AllowDBNull = True
                 End If
 
-            ElseIf SysMode = 1 Then ' Manuale 
+            ElseIf SysMode = CODICE_6DIGIT Then ' Manuale 
 
                 dtName.UtenteColumn.Unique = True
                 dtName.UtenteColumn.AllowDBNull = False
@@ -637,7 +637,7 @@ Partial Public Class frmDataView
                         RandomizeNameRecords()
                     End If
                     '   Procedura per l'ordinamento idei Nomi in caso di Bridetia e 5.Attach.
-                    If Articolo = 6 And Not SysMode = 2 Then
+                    If Articolo = 6 And Not SysMode = CODICE_INDNoNome Then
                         '(se Artcolo =6 sempre Bridetia Mode cioè SysMode <> 2)
                         DatasetSort()
                     End If

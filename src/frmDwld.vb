@@ -159,7 +159,7 @@ Public Class frmDwld
                 strInd = "00"
             End If
 
-            If SysMode = 1 Then 'cmd caricamento rubrica con codici indirizzo
+            If SysMode = CODICE_6DIGIT Then 'cmd caricamento rubrica con codici indirizzo
                 strInd = "1" + strInd
             Else 'cmd caricamento rubrica senza codici indirizzo
                 strInd = "0" + strInd
@@ -481,7 +481,7 @@ Public Class frmDwld
         If SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP Then
             'nuova versione
             Select Case SysMode
-                Case 1
+                Case CODICE_INDNome
                     strUtente = AdjName(drv("Utente"))
                     Dim strCodice As String = AdjCode(drv("Codice"))
                     Dim strPlot As String
@@ -498,7 +498,7 @@ Public Class frmDwld
                                   strCodiceInd + strPlot + _
                                   ETX
 
-                Case 2
+                Case CODICE_INDNoNome
                     strUtente = AdjName("")
                     Dim strCodice As String = AdjCode(drv("Codice"))
                     Dim strPlot As String
@@ -512,7 +512,7 @@ Public Class frmDwld
                     strBufferTx = STX + strRecord + strCodice + strUtente + _
                                   strCodiceInd + strPlot + _
                                   ETX
-                Case 0
+                Case STANDARD
                     strUtente = AdjName(drv("Utente"))
                     Dim strCodice As String = AdjCode(drv("Codice"))
                     Dim strPlot As String
@@ -527,7 +527,7 @@ Public Class frmDwld
                                 ETX
                     End If
 
-                Case 3
+                Case CODICE_INDNomeAlfaNum
 
                     strUtente = AdjName(drv("Utente"))
                     Dim strCodice As String = AdjCode(drv("Codice"))
@@ -542,7 +542,7 @@ Public Class frmDwld
                     strBufferTx = STX + strRecord + strCodice + strUtente + _
                                   strCodiceInd + strPlot + _
                                   ETX
-                Case 4
+                Case CODICE_INDNoNomeAlfaNum
                     strUtente = AdjName("")
                     Dim strCodice As String = AdjCode(drv("Codice"))
                     strCodiceInd = AdjCodeIndAlfaNum(CStr(drv("CodiceInd")).ToUpper)
@@ -557,7 +557,7 @@ Public Class frmDwld
                                   strCodiceInd + strPlot + _
                                   ETX
 
-                Case 5
+                Case CODICE_INDNomeImmotec
 
                     strUtente = AdjName(drv("Utente"))
                     Dim strCodice As String = AdjCode(drv("Codice"))
@@ -573,7 +573,7 @@ Public Class frmDwld
                     strBufferTx = STX + strRecord + strCodice + Strings.Left(strUtente, MaxCaratteri) + "  " + bridetiaKey + strCodiceInd + _
                                   strPlot + _
                                   ETX
-                Case 6
+                Case CODICE_StandardImmotec
                     strUtente = AdjName(drv("Utente"))
                     Dim strCodice As String = AdjCode(drv("Codice"))
                     Dim bridetiaKey As String = GetChar(drv("BridetiaKey"), 1)
@@ -593,7 +593,7 @@ Public Class frmDwld
             End Select
         Else
             'vecchia versione
-            If SysMode = 1 Then 'con codice indirizzo
+            If SysMode = CODICE_6DIGIT Then 'con codice indirizzo
 
                 strUtente = AdjName(drv("Utente"))
                 Dim strCodice As String = AdjCode(drv("Codice")) + _
@@ -1020,7 +1020,7 @@ Public Class frmDwld
             strInd = strInd + "0"
         Else
 
-            If SysMode = 1 Then  'cmd caricamento rubrica con codice indirizzo
+            If SysMode = CODICE_6DIGIT Then  'cmd caricamento rubrica con codice indirizzo
                 strInd = "1" + strInd
             Else    'cmd caricamento rubrica senza codice indirizzo
                 strInd = "0" + strInd
@@ -1125,7 +1125,7 @@ Public Class frmDwld
                     CommPort.Timeout = 5000  'impostazione del timeout di ricezione
                 End If
             ElseIf (Articolo = PRODOTTO.business Or Articolo = PRODOTTO.dalneza Or Articolo = PRODOTTO.canbera1) _
-                And (SysMode = 1 Or SysMode = 2 Or SysMode = 3 Or SysMode = 4) Then
+                And (SysMode = CODICE_INDNome Or SysMode = CODICE_INDNoNome Or SysMode = CODICE_INDNomeAlfaNum Or SysMode = CODICE_INDNoNomeAlfaNum) Then
                 MsgBox(Text105(Language), MsgBoxStyle.Information, System.Windows.Forms.Application.ProductName)
                 CommPort.Close()
                 DoEraseRubr = Nothing
@@ -1328,7 +1328,7 @@ Public Class frmDwld
                     Else
                         SysType = SIMPLEBUS_TOP
                     End If
-                    SysMode = 0
+                    SysMode = STANDARD
                     nByteRx = 24
                     WaitCfg = True
 
@@ -1339,7 +1339,7 @@ Public Class frmDwld
                     Else
                         SysType = SIMPLEBUS_TOP
                     End If
-                    SysMode = 1
+                    SysMode = CODICE_INDNome
                     nByteRx = 30
                     WaitCfg = True
 
@@ -1350,7 +1350,7 @@ Public Class frmDwld
                     Else
                         SysType = SIMPLEBUS_TOP
                     End If
-                    SysMode = 2
+                    SysMode = CODICE_INDNoNome
                     nByteRx = 30
                     WaitCfg = True
 
@@ -1361,7 +1361,7 @@ Public Class frmDwld
                     Else
                         SysType = SIMPLEBUS_TOP
                     End If
-                    SysMode = 3
+                    SysMode = CODICE_INDNomeAlfaNum
                     nByteRx = 30
                     WaitCfg = True
 
@@ -1372,7 +1372,7 @@ Public Class frmDwld
                     Else
                         SysType = SIMPLEBUS_TOP
                     End If
-                    SysMode = 4
+                    SysMode = CODICE_INDNoNomeAlfaNum
                     nByteRx = 30
                     WaitCfg = True
 
@@ -1383,7 +1383,7 @@ Public Class frmDwld
                     Else
                         SysType = SIMPLEBUS_TOP
                     End If
-                    SysMode = 5
+                    SysMode = CODICE_INDNomeImmotec
                     nByteRx = 30
                     WaitCfg = True
                 ElseIf CommPort.InputStream(1) = Asc(CMD_ChStandardImmotec) Or CommPort.InputStream(1) = Asc(CMD_ChStandardImmotec_Top) Then
@@ -1393,19 +1393,19 @@ Public Class frmDwld
                     Else
                         SysType = SIMPLEBUS_TOP
                     End If
-                    SysMode = 6
+                    SysMode = CODICE_StandardImmotec
                     nByteRx = 30
                     WaitCfg = True
 
                 ElseIf CommPort.InputStream(1) = Asc(CMD_Ch4DIGIT) Then
                     SysType = COMELBUS
-                    SysMode = 0
+                    SysMode = CODICE_4DIGIT
                     nByteRx = 27
                     WaitCfg = True
 
                 ElseIf CommPort.InputStream(1) = Asc(CMD_Ch6DIGIT) Then
                     SysType = COMELBUS
-                    SysMode = 1
+                    SysMode = CODICE_6DIGIT
                     nByteRx = 27
                     WaitCfg = True
                 Else

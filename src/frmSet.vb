@@ -251,8 +251,8 @@ Partial Public Class frmSet
             PublicVar.SysType = COMELBUS
             ' SysMode may still hold a Simplebus mode, so the checked 4 Digit or 6 Digit radio is
             ' replayed here.
-            If RadioButton1.Checked Then PublicVar.SysMode = 0
-            If RadioButton2.Checked Then PublicVar.SysMode = 1
+            If RadioButton1.Checked Then PublicVar.SysMode = CODICE_4DIGIT
+            If RadioButton2.Checked Then PublicVar.SysMode = CODICE_6DIGIT
             GroupBox1.Visible = False
             GroupBox1.Enabled = False
             GroupBox2.Visible = True
@@ -288,13 +288,13 @@ Partial Public Class frmSet
     Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked = True Then
             ' SysMode is shared with the Simplebus addressing radios, which write 0 to 6.
-            PublicVar.SysMode = 0
+            PublicVar.SysMode = CODICE_4DIGIT
         End If
     End Sub
 
     Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton2.Checked = True Then
-            PublicVar.SysMode = 1
+            PublicVar.SysMode = CODICE_6DIGIT
         End If
     End Sub
 
@@ -393,7 +393,7 @@ Partial Public Class frmSet
     ''' index 0 raises no SelectedIndexChanged.
     ''' </summary>
     Private Sub RdBtnSbCodIndAlfaNum_Checked_True()
-        PublicVar.SysMode = 4
+        PublicVar.SysMode = CODICE_INDNoNomeAlfaNum
         PublicVar.Articolo = 0
         Label6.Text = ""
         ' Alphanumeric codes use the same combo on Simplebus and Simplebus TOP, unlike the
@@ -418,7 +418,7 @@ Partial Public Class frmSet
     End Sub
 
     Private Sub RdBtnSbIndNome_Checked_True()
-        PublicVar.SysMode = 1
+        PublicVar.SysMode = CODICE_INDNome
         PublicVar.Articolo = 0
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Then
@@ -453,7 +453,7 @@ Partial Public Class frmSet
     End Sub
 
     Private Sub RdBtnSbCodIndAlfaNumNome_Checked_True()
-        PublicVar.SysMode = 3
+        PublicVar.SysMode = CODICE_INDNomeAlfaNum
         PublicVar.Articolo = 0
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
@@ -474,7 +474,7 @@ Partial Public Class frmSet
     End Sub
 
     Private Sub RdBtnSbImmotec_Checked_True()
-        PublicVar.SysMode = 6
+        PublicVar.SysMode = CODICE_StandardImmotec
         PublicVar.Articolo = 0
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
@@ -496,7 +496,7 @@ Partial Public Class frmSet
     End Sub
 
     Private Sub RdBtnSbImmotecInd_Checked_True()
-        PublicVar.SysMode = 5
+        PublicVar.SysMode = CODICE_INDNomeImmotec
         PublicVar.Articolo = 0
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
@@ -519,7 +519,7 @@ Partial Public Class frmSet
 
 
     Private Sub RdBtnSbStandard_Checked_True()
-        PublicVar.SysMode = 0
+        PublicVar.SysMode = STANDARD
         PublicVar.Articolo = 0
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Then
@@ -554,7 +554,7 @@ Partial Public Class frmSet
 
 
     Private Sub RdBtnSbInd_Checked_True()
-        PublicVar.SysMode = 2
+        PublicVar.SysMode = CODICE_INDNoNome
         PublicVar.Articolo = 0
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Then

@@ -195,7 +195,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChSTAND)
                         SysType = SIMPLEBUS
-                        SysMode = 0
+                        SysMode = STANDARD
                         nByteRx = 6 + MaxCaratteri
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -211,7 +211,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndNOME)
                         SysType = SIMPLEBUS
-                        SysMode = 1
+                        SysMode = CODICE_INDNome
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -227,7 +227,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndNoNOME)
                         SysType = SIMPLEBUS
-                        SysMode = 2
+                        SysMode = CODICE_INDNoNome
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -243,7 +243,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndAlfanumNOME)
                         SysType = SIMPLEBUS
-                        SysMode = 3
+                        SysMode = CODICE_INDNomeAlfaNum
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -259,7 +259,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndAlfanumNoNOME)
                         SysType = SIMPLEBUS
-                        SysMode = 4
+                        SysMode = CODICE_INDNoNomeAlfaNum
                         nByteRx = 6 + MaxCaratteri + 6
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -275,7 +275,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndImmotec)
                         SysType = SIMPLEBUS
-                        SysMode = 5
+                        SysMode = CODICE_INDNomeImmotec
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
                         Else
@@ -297,7 +297,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChStandardImmotec)
                         SysType = SIMPLEBUS
-                        SysMode = 6
+                        SysMode = CODICE_StandardImmotec
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
                         Else
@@ -318,7 +318,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChSTAND_Top)
                         SysType = SIMPLEBUS_TOP
-                        SysMode = 0
+                        SysMode = STANDARD
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -334,7 +334,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndNOME_Top)
                         SysType = SIMPLEBUS_TOP
-                        SysMode = 1
+                        SysMode = CODICE_INDNome
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -350,7 +350,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndNoNOME_Top)
                         SysType = SIMPLEBUS_TOP
-                        SysMode = 2
+                        SysMode = CODICE_INDNoNome
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -366,7 +366,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndAlfanumNOME_Top)
                         SysType = SIMPLEBUS_TOP
-                        SysMode = 3
+                        SysMode = CODICE_INDNomeAlfaNum
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -382,7 +382,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndAlfanumNoNOME_Top)
                         SysType = SIMPLEBUS_TOP
-                        SysMode = 4
+                        SysMode = CODICE_INDNoNomeAlfaNum
                         nByteRx = 6 + MaxCaratteri + 6 + 3
                         If frmBuffer(2) = &HF3 Then frmBuffer(2) = &H3
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
@@ -398,7 +398,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChCodIndImmotec_Top)
                         SysType = SIMPLEBUS_TOP
-                        SysMode = 5
+                        SysMode = CODICE_INDNomeImmotec
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
                         Else
@@ -419,7 +419,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_ChStandardImmotec_Top)
                         SysType = SIMPLEBUS_TOP
-                        SysMode = 6
+                        SysMode = CODICE_StandardImmotec
                         If Articolo = 5 Or Articolo = 6 Then
                            MaxCaratteri = 18
                         Else
@@ -441,7 +441,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_Ch4DIGIT)
                         SysType = COMELBUS
-                        SysMode = 0
+                        SysMode = CODICE_4DIGIT
                         nByteRx = 27
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
                         If nRecord > 0 Then
@@ -456,7 +456,7 @@ Public Class frmUpl
 
                      Case Asc(CMD_Ch6DIGIT)
                         SysType = COMELBUS
-                        SysMode = 1
+                        SysMode = CODICE_6DIGIT
                         nByteRx = 27
                         nRecord = frmBuffer(2) * 256 + frmBuffer(3)
                         If nRecord > 0 Then
@@ -755,35 +755,35 @@ endloop1:
          Select Case PublicVar.SysType
             Case SIMPLEBUS 'STAND
                Select Case PublicVar.SysMode
-                  Case 0 'STAND
+                  Case STANDARD 'STAND
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      DecodeNameString = 0
-                  Case 1 'CODICIND NOME
-                     dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
-                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
-                     DecodeNameString = 0
-                  Case 2 'CODICIND No NOME
-                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
-                     DecodeNameString = 0
-                  Case 3 'CODICIND NOME
+                  Case CODICE_INDNome 'CODICIND NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
                      DecodeNameString = 0
-                  Case 4 'CODICIND No NOME
+                  Case CODICE_INDNoNome 'CODICIND No NOME
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
                      DecodeNameString = 0
-                  Case 5 'Immotec Key NOME
+                  Case CODICE_INDNomeAlfaNum 'CODICIND NOME
+                     dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
+                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
+                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
+                     DecodeNameString = 0
+                  Case CODICE_INDNoNomeAlfaNum 'CODICIND No NOME
+                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
+                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
+                     DecodeNameString = 0
+                  Case CODICE_INDNomeImmotec 'Immotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 2, 1)
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri + 2 + 1, 5)
                      DecodeNameString = 0
-                  Case 6 'StandardImmotec Key NOME
+                  Case CODICE_StandardImmotec 'StandardImmotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 1, 1)
@@ -793,41 +793,41 @@ endloop1:
                End Select
             Case SIMPLEBUS_TOP 'Top
                Select Case PublicVar.SysMode
-                  Case 0 'STAND
+                  Case STANDARD 'STAND
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 6, 3))
                      DecodeNameString = 0
-                  Case 1 'CODICIND NOME
-                     dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
-                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
-                     dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 6, 3))
-                     DecodeNameString = 0
-                  Case 2 'CODICIND No NOME
-                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
-                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
-                     dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 6, 3))
-                     DecodeNameString = 0
-                  Case 3 'CODICIND NOME
+                  Case CODICE_INDNome 'CODICIND NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
                      dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 6, 3))
                      DecodeNameString = 0
-                  Case 4 'CODICIND No NOME
+                  Case CODICE_INDNoNome 'CODICIND No NOME
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
                      dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 6, 3))
                      DecodeNameString = 0
-                  Case 5 'Immotec Key NOME
+                  Case CODICE_INDNomeAlfaNum 'CODICIND NOME
+                     dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
+                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
+                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
+                     dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 6, 3))
+                     DecodeNameString = 0
+                  Case CODICE_INDNoNomeAlfaNum 'CODICIND No NOME
+                     dr2("Codice") = CInt(Mid$(Record, 3, 3))
+                     dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri, 6)
+                     dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 6, 3))
+                     DecodeNameString = 0
+                  Case CODICE_INDNomeImmotec 'Immotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 2, 1)
                      dr2("CodiceInd") = Mid$(Record, 6 + MaxCaratteri + 2 + 1, 5)
                      dr2("Plot") = CInt(Mid$(Record, 6 + MaxCaratteri + 2 + 1 + 5, 3))
                      DecodeNameString = 0
-                  Case 6 'StandardImmotec Key NOME
+                  Case CODICE_StandardImmotec 'StandardImmotec Key NOME
                      dr2("Utente") = Trim(Mid$(Record, 6, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 3))
                      dr2("BridetiaKey") = Mid$(Record, 6 + MaxCaratteri + 1, 1)
@@ -838,11 +838,11 @@ endloop1:
                End Select
             Case COMELBUS 'Horizon
                Select Case PublicVar.SysMode
-                  Case 0 'STAND
+                  Case CODICE_4DIGIT 'STAND
                      dr2("Utente") = Trim(Mid$(Record, 9, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 4))
                      DecodeNameString = 0
-                  Case 1 'CODICIND NOME
+                  Case CODICE_6DIGIT 'CODICIND NOME
                      dr2("Utente") = Trim(Mid$(Record, 9, MaxCaratteri))
                      dr2("Codice") = CInt(Mid$(Record, 3, 4))
                      dr2("Plot") = CInt(Mid$(Record, 7, 2))
@@ -852,7 +852,7 @@ endloop1:
                End Select
          End Select
 
-         If PublicVar.SysMode <> 2 And PublicVar.SysMode <> 4 Then
+         If PublicVar.SysMode <> CODICE_INDNoNome And PublicVar.SysMode <> CODICE_INDNoNomeAlfaNum Then
             For n = 0 To Len(dr2("Utente")) - 1
 
                Select Case PublicVar.SysType
