@@ -94,27 +94,27 @@ Public Class frmConfig
                     ' Alphanumeric modes: index 0 gives 0 and index 1 gives 5. Any other index,
                     ' including -1, leaves the previous Articolo.
                     Select Case ComboBoxCodAlfanum.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
+                        Case 0 : PublicVar.Articolo = Art3340_3342_AlfaNum
+                        Case 1 : PublicVar.Articolo = Art3360
                     End Select
                 ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                     Select Case ComboBoxCodAlfanum.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
+                        Case 0 : PublicVar.Articolo = Art3340_3342_AlfaNum
+                        Case 1 : PublicVar.Articolo = Art3360
                     End Select
                 ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                     ' Combo for both modes 5 and 6: index 0, 1 and 2 give 0, 5 and 6. Example:
                     ' index 2 gives 6.
                     Select Case ComboBoxSbBridetia.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
-                        Case 2 : PublicVar.Articolo = 6
+                        Case 0 : PublicVar.Articolo = Art3340_3342
+                        Case 1 : PublicVar.Articolo = Art3360
+                        Case 2 : PublicVar.Articolo = Art3451
                     End Select
                 ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                     Select Case ComboBoxSbBridetia.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
-                        Case 2 : PublicVar.Articolo = 6
+                        Case 0 : PublicVar.Articolo = Art3340_3342
+                        Case 1 : PublicVar.Articolo = Art3360
+                        Case 2 : PublicVar.Articolo = Art3451
                     End Select
                 End If
             ElseIf RadioBtnSbTop.Checked Then
@@ -124,61 +124,61 @@ Public Class frmConfig
                 ' outside 0-7 leaves Articolo unchanged.
                 If PublicVar.SysMode = STANDARD Then
                     Select Case ComboBoxSbTop.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 2
-                        Case 2 : PublicVar.Articolo = 3
-                        Case 3 : PublicVar.Articolo = 4
-                        Case 4 : PublicVar.Articolo = 5
-                        Case 5 : PublicVar.Articolo = 6
-                        Case 6 : PublicVar.Articolo = 7
-                        Case 7 : PublicVar.Articolo = 8
+                        Case 0 : PublicVar.Articolo = Art3340_3342
+                        Case 1 : PublicVar.Articolo = Art3072_A
+                        Case 2 : PublicVar.Articolo = Art3070_A
+                        Case 3 : PublicVar.Articolo = Art1998_A
+                        Case 4 : PublicVar.Articolo = Art3360
+                        Case 5 : PublicVar.Articolo = Art3451
+                        Case 6 : PublicVar.Articolo = Art3072_B
+                        Case 7 : PublicVar.Articolo = Art3070_B
                     End Select
 
                 ElseIf PublicVar.SysMode = CODICE_INDNome Then
                     Select Case ComboBoxSbTop.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 2
-                        Case 2 : PublicVar.Articolo = 3
-                        Case 3 : PublicVar.Articolo = 4
-                        Case 4 : PublicVar.Articolo = 5
-                        Case 5 : PublicVar.Articolo = 6
-                        Case 6 : PublicVar.Articolo = 7
-                        Case 7 : PublicVar.Articolo = 8
+                        Case 0 : PublicVar.Articolo = Art3340_3342
+                        Case 1 : PublicVar.Articolo = Art3072_A
+                        Case 2 : PublicVar.Articolo = Art3070_A
+                        Case 3 : PublicVar.Articolo = Art1998_A
+                        Case 4 : PublicVar.Articolo = Art3360
+                        Case 5 : PublicVar.Articolo = Art3451
+                        Case 6 : PublicVar.Articolo = Art3072_B
+                        Case 7 : PublicVar.Articolo = Art3070_B
                     End Select
 
                 ElseIf PublicVar.SysMode = CODICE_INDNoNome Then
                     Select Case ComboBoxSbTop.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 2
-                        Case 2 : PublicVar.Articolo = 3
-                        Case 3 : PublicVar.Articolo = 4
-                        Case 4 : PublicVar.Articolo = 5
-                        Case 5 : PublicVar.Articolo = 6
-                        Case 6 : PublicVar.Articolo = 7
-                        Case 7 : PublicVar.Articolo = 8
+                        Case 0 : PublicVar.Articolo = Art3340_3342
+                        Case 1 : PublicVar.Articolo = Art3072_A
+                        Case 2 : PublicVar.Articolo = Art3070_A
+                        Case 3 : PublicVar.Articolo = Art1998_A
+                        Case 4 : PublicVar.Articolo = Art3360
+                        Case 5 : PublicVar.Articolo = Art3451
+                        Case 6 : PublicVar.Articolo = Art3072_B
+                        Case 7 : PublicVar.Articolo = Art3070_B
                     End Select
                 ElseIf PublicVar.SysMode = CODICE_INDNomeAlfaNum Then
                     Select Case ComboBoxCodAlfanum.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
+                        Case 0 : PublicVar.Articolo = Art3340_3342_AlfaNum
+                        Case 1 : PublicVar.Articolo = Art3360
                     End Select
                 ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                     Select Case ComboBoxCodAlfanum.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
+                        Case 0 : PublicVar.Articolo = Art3340_3342_AlfaNum
+                        Case 1 : PublicVar.Articolo = Art3360
                     End Select
 
                 ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                     Select Case ComboBoxSbBridetia.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
-                        Case 2 : PublicVar.Articolo = 6
+                        Case 0 : PublicVar.Articolo = Art3340_3342
+                        Case 1 : PublicVar.Articolo = Art3360
+                        Case 2 : PublicVar.Articolo = Art3451
                     End Select
                 ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                     Select Case ComboBoxSbBridetia.SelectedIndex
-                        Case 0 : PublicVar.Articolo = 0
-                        Case 1 : PublicVar.Articolo = 5
-                        Case 2 : PublicVar.Articolo = 6
+                        Case 0 : PublicVar.Articolo = Art3340_3342
+                        Case 1 : PublicVar.Articolo = Art3360
+                        Case 2 : PublicVar.Articolo = Art3451
                     End Select
                 End If
             End If
@@ -400,43 +400,43 @@ Public Class frmConfig
                 ' For modes other than standard, the upload checkbox is enabled only for Articolo
                 ' 0, 5 or 6. In TOP modes 2-4 only 0 or 5 enable it. This runs only at load, so
                 ' later mode or model changes leave it as set here.
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 ComboBoxSimple.SelectedIndex = PublicVar.Articolo
             ElseIf PublicVar.SysMode = CODICE_INDNoNome Then
                 RdBtnSbInd.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 ComboBoxSimple.SelectedIndex = PublicVar.Articolo
             ElseIf PublicVar.SysMode = CODICE_INDNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNumNome.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
                     ' Codes other than 0 and 5 leave the combo at index 0, as set by the mode
                     ' radio handler.
-                    Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
-                    Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
+                    Case Art3340_3342_AlfaNum : ComboBoxCodAlfanum.SelectedIndex = 0
+                    Case Art3360 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
             ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNum.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
-                    Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
+                    Case Art3340_3342_AlfaNum : ComboBoxCodAlfanum.SelectedIndex = 0
+                    Case Art3360 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
             ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                 RdBtnSbBridetiaInd.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxSbBridetia.SelectedIndex = 0
-                    Case 5 : ComboBoxSbBridetia.SelectedIndex = 1
-                    Case 6 : ComboBoxSbBridetia.SelectedIndex = 2
+                    Case Art3340_3342 : ComboBoxSbBridetia.SelectedIndex = 0
+                    Case Art3360 : ComboBoxSbBridetia.SelectedIndex = 1
+                    Case Art3451 : ComboBoxSbBridetia.SelectedIndex = 2
                 End Select
             ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                 RdBtnSbStandardBridetia.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxSbBridetia.SelectedIndex = 0
-                    Case 5 : ComboBoxSbBridetia.SelectedIndex = 1
-                    Case 6 : ComboBoxSbBridetia.SelectedIndex = 2
+                    Case Art3340_3342 : ComboBoxSbBridetia.SelectedIndex = 0
+                    Case Art3360 : ComboBoxSbBridetia.SelectedIndex = 1
+                    Case Art3451 : ComboBoxSbBridetia.SelectedIndex = 2
                 End Select
             End If
         ElseIf PublicVar.SysType = SIMPLEBUS_TOP Then
@@ -445,70 +445,70 @@ Public Class frmConfig
                 RdBtnSbStandard.Checked = True
                 ChkBoxCancNomi.Enabled = True
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxSbTop.SelectedIndex = 0
-                    Case 2 : ComboBoxSbTop.SelectedIndex = 1
-                    Case 3 : ComboBoxSbTop.SelectedIndex = 2
-                    Case 4 : ComboBoxSbTop.SelectedIndex = 3
-                    Case 5 : ComboBoxSbTop.SelectedIndex = 4
-                    Case 6 : ComboBoxSbTop.SelectedIndex = 5
-                    Case 7 : ComboBoxSbTop.SelectedIndex = 6
-                    Case 8 : ComboBoxSbTop.SelectedIndex = 7
+                    Case Art3340_3342 : ComboBoxSbTop.SelectedIndex = 0
+                    Case Art3072_A : ComboBoxSbTop.SelectedIndex = 1
+                    Case Art3070_A : ComboBoxSbTop.SelectedIndex = 2
+                    Case Art1998_A : ComboBoxSbTop.SelectedIndex = 3
+                    Case Art3360 : ComboBoxSbTop.SelectedIndex = 4
+                    Case Art3451 : ComboBoxSbTop.SelectedIndex = 5
+                    Case Art3072_B : ComboBoxSbTop.SelectedIndex = 6
+                    Case Art3070_B : ComboBoxSbTop.SelectedIndex = 7
                 End Select
             ElseIf PublicVar.SysMode = CODICE_INDNome Then
                 RdBtnSbIndNome.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxSbTop.SelectedIndex = 0
-                    Case 2 : ComboBoxSbTop.SelectedIndex = 1
-                    Case 3 : ComboBoxSbTop.SelectedIndex = 2
-                    Case 4 : ComboBoxSbTop.SelectedIndex = 3
-                    Case 5 : ComboBoxSbTop.SelectedIndex = 4
-                    Case 6 : ComboBoxSbTop.SelectedIndex = 5
-                    Case 7 : ComboBoxSbTop.SelectedIndex = 6
-                    Case 8 : ComboBoxSbTop.SelectedIndex = 7
+                    Case Art3340_3342 : ComboBoxSbTop.SelectedIndex = 0
+                    Case Art3072_A : ComboBoxSbTop.SelectedIndex = 1
+                    Case Art3070_A : ComboBoxSbTop.SelectedIndex = 2
+                    Case Art1998_A : ComboBoxSbTop.SelectedIndex = 3
+                    Case Art3360 : ComboBoxSbTop.SelectedIndex = 4
+                    Case Art3451 : ComboBoxSbTop.SelectedIndex = 5
+                    Case Art3072_B : ComboBoxSbTop.SelectedIndex = 6
+                    Case Art3070_B : ComboBoxSbTop.SelectedIndex = 7
                 End Select
             ElseIf PublicVar.SysMode = CODICE_INDNoNome Then
                 RdBtnSbInd.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxSbTop.SelectedIndex = 0
-                    Case 2 : ComboBoxSbTop.SelectedIndex = 1
-                    Case 3 : ComboBoxSbTop.SelectedIndex = 2
-                    Case 4 : ComboBoxSbTop.SelectedIndex = 3
-                    Case 5 : ComboBoxSbTop.SelectedIndex = 4
-                    Case 6 : ComboBoxSbTop.SelectedIndex = 5
-                    Case 7 : ComboBoxSbTop.SelectedIndex = 6
-                    Case 8 : ComboBoxSbTop.SelectedIndex = 7
+                    Case Art3340_3342 : ComboBoxSbTop.SelectedIndex = 0
+                    Case Art3072_A : ComboBoxSbTop.SelectedIndex = 1
+                    Case Art3070_A : ComboBoxSbTop.SelectedIndex = 2
+                    Case Art1998_A : ComboBoxSbTop.SelectedIndex = 3
+                    Case Art3360 : ComboBoxSbTop.SelectedIndex = 4
+                    Case Art3451 : ComboBoxSbTop.SelectedIndex = 5
+                    Case Art3072_B : ComboBoxSbTop.SelectedIndex = 6
+                    Case Art3070_B : ComboBoxSbTop.SelectedIndex = 7
                 End Select
             ElseIf PublicVar.SysMode = CODICE_INDNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNumNome.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
-                    Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
+                    Case Art3340_3342_AlfaNum : ComboBoxCodAlfanum.SelectedIndex = 0
+                    Case Art3360 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
             ElseIf PublicVar.SysMode = CODICE_INDNoNomeAlfaNum Then
                 RdBtnSbCodIndAlfaNum.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxCodAlfanum.SelectedIndex = 0
-                    Case 5 : ComboBoxCodAlfanum.SelectedIndex = 1
+                    Case Art3340_3342_AlfaNum : ComboBoxCodAlfanum.SelectedIndex = 0
+                    Case Art3360 : ComboBoxCodAlfanum.SelectedIndex = 1
                 End Select
             ElseIf PublicVar.SysMode = CODICE_INDNomeImmotec Then
                 RdBtnSbBridetiaInd.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxSbBridetia.SelectedIndex = 0
-                    Case 5 : ComboBoxSbBridetia.SelectedIndex = 1
-                    Case 6 : ComboBoxSbBridetia.SelectedIndex = 2
+                    Case Art3340_3342 : ComboBoxSbBridetia.SelectedIndex = 0
+                    Case Art3360 : ComboBoxSbBridetia.SelectedIndex = 1
+                    Case Art3451 : ComboBoxSbBridetia.SelectedIndex = 2
                 End Select
             ElseIf PublicVar.SysMode = CODICE_StandardImmotec Then
                 RdBtnSbStandardBridetia.Checked = True
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 0 Or PublicVar.Articolo = 6 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3451 Then ChkBoxCancNomi.Enabled = True Else ChkBoxCancNomi.Enabled = False
                 Select Case PublicVar.Articolo
-                    Case 0 : ComboBoxSbBridetia.SelectedIndex = 0
-                    Case 5 : ComboBoxSbBridetia.SelectedIndex = 1
-                    Case 6 : ComboBoxSbBridetia.SelectedIndex = 2
+                    Case Art3340_3342 : ComboBoxSbBridetia.SelectedIndex = 0
+                    Case Art3360 : ComboBoxSbBridetia.SelectedIndex = 1
+                    Case Art3451 : ComboBoxSbBridetia.SelectedIndex = 2
                 End Select
             End If
         Else

@@ -182,7 +182,7 @@ Partial Public Class frmDataView
                 End Try
 
                 ' Only digits and uppercase A-F are accepted, so lowercase hex fails.
-                If Articolo = 5 Then    'scheda temporizzata HEX
+                If Articolo = Art3360 Then    'scheda temporizzata HEX
                     For jj As Integer = 0 To strZeri1.Length - 1
                         If Not ((strZeri1.Chars(jj) >= "0" And strZeri1.Chars(jj) <= "9") Or _
                                  (strZeri1.Chars(jj) >= "A" And strZeri1.Chars(jj) <= "F")) Then
@@ -192,7 +192,7 @@ Partial Public Class frmDataView
                         End If
                     Next
                 End If
-                If Articolo = 6 Then    'scheda temporizzata DEC
+                If Articolo = Art3451 Then    'scheda temporizzata DEC
                     For jj As Integer = 0 To strZeri1.Length - 1
                         If Not ((strZeri1.Chars(jj) >= "0" And strZeri1.Chars(jj) <= "9")) Then
                             ChechOk = False

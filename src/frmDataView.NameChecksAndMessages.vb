@@ -80,7 +80,7 @@ Partial Public Class frmDataView
         PwdString = CampoPwdGridTextBox.Text
 
         Select Case Articolo
-            Case 5
+            Case Art3360
                 ' Only 0-9, A-F and a-f get through, so the password is hexadecimal.
                 If ((e.KeyChar >= "G") And (e.KeyChar <= "`")) Or _
                     ((e.KeyChar >= "g") And (e.KeyChar <= "~")) Or _
@@ -90,7 +90,7 @@ Partial Public Class frmDataView
                     MsgBox(Text135(Language), MsgBoxStyle.Exclamation, Application.ProductName)
                     e.Handled = True
                 End If
-            Case 6
+            Case Art3451
                 ' Only the digits 0-9 get through.
                 If ((e.KeyChar >= ":") And (e.KeyChar <= "~")) Or _
                     ((e.KeyChar >= Chr(32)) And (e.KeyChar <= "/")) Or _
@@ -356,7 +356,7 @@ Partial Public Class frmDataView
                         SortedList1.Add(TestName, DupName)
                     Catch exceptionName As Exception
                         'Verifica che le try sullo stesso articolo non siano dell'errore
-                        If Articolo = 5 Or Articolo = 6 Then
+                        If Articolo = Art3360 Or Articolo = Art3451 Then
                             ' A repeated indirect code is tolerated for Articolo 5 and 6 only when
                             ' every row carrying it also has the same Codice (and, for SysType 2,
                             ' the same Plot); the current row matches itself, so CarattValido
@@ -408,7 +408,7 @@ Partial Public Class frmDataView
                     ' modes accept decimal digits only.
                     If SysMode = CODICE_INDNomeAlfaNum Or SysMode = CODICE_INDNoNomeAlfaNum Then
                         'Controllo caratteri validi
-                        If Articolo = 5 Then
+                        If Articolo = Art3360 Then
                             For BkSpace = 0 To TestName.Length - 1
                                 If (Not (TestName(BkSpace) >= "0" And TestName(BkSpace) <= "9")) And (Not (TestName(BkSpace) >= "A" And TestName(BkSpace) <= "F")) Then
                                     ColCampo = False

@@ -215,8 +215,8 @@ Partial Public Class frmDataView
 
         ' DoubleLine is true for Articolo 0, 5 or 6 on SysType 1 or 2, and for Articolo 0 on
         ' SysType 0. The SysType 0 branch below sets it again with the same result.
-        If (PublicVar.Articolo = 0 Or PublicVar.Articolo = 5 Or PublicVar.Articolo = 6) And (PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP) _
-        Or (PublicVar.Articolo = 0 And PublicVar.SysType = COMELBUS) Then
+        If (PublicVar.Articolo = Art3340_3342 Or PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3451) And (PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP) _
+        Or (PublicVar.Articolo = Art3350_3352 And PublicVar.SysType = COMELBUS) Then
             PublicVar.DoubleLine = True
         Else
             PublicVar.DoubleLine = False
@@ -232,32 +232,32 @@ Partial Public Class frmDataView
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             PublicVar.MaxCodice = 240 ' Indice massimo num. cod.
             PublicVar.MaxPlot = 500 ' Indice massimo num. plot.
-            If PublicVar.Articolo = 0 Then
+            If PublicVar.Articolo = Art3340_3342 Then
                 PublicVar.MaxNOMI = 1100 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
-            ElseIf PublicVar.Articolo = 5 Then
+            ElseIf PublicVar.Articolo = Art3360 Then
                 PublicVar.MaxNOMI = 3500 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 20 ' Lunghezza del campo Utente
                 PublicVar.MaxChPwd = 6 ' Lunghezza del campo Codice per Password
                 PublicVar.MaxPassword = 6000 ' Num. max. Codici Utente con password associata
-            ElseIf PublicVar.Articolo = 4 Then
+            ElseIf PublicVar.Articolo = Art1998_A Then
                 PublicVar.MaxNOMI = 1500 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 16 ' Lunghezza del campo Utente
-            ElseIf PublicVar.Articolo = 2 Then
+            ElseIf PublicVar.Articolo = Art3072_A Then
                 PublicVar.MaxNOMI = 999 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
-            ElseIf PublicVar.Articolo = 3 Then
+            ElseIf PublicVar.Articolo = Art3070_A Then
                 PublicVar.MaxNOMI = 1500 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
-            ElseIf PublicVar.Articolo = 6 Then
+            ElseIf PublicVar.Articolo = Art3451 Then
                 PublicVar.MaxNOMI = 4000 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 20 ' Lunghezza del campo Utente
                 PublicVar.MaxChPwd = 6 ' Lunghezza del campo Codice per Password
                 PublicVar.MaxPassword = 4000 ' Num. max. Codici Utente con password associata
-            ElseIf PublicVar.Articolo = 7 Then
+            ElseIf PublicVar.Articolo = Art3072_B Then
                 PublicVar.MaxNOMI = 1400 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
-            ElseIf PublicVar.Articolo = 8 Then
+            ElseIf PublicVar.Articolo = Art3070_B Then
                 PublicVar.MaxNOMI = 1000 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
             Else
@@ -268,12 +268,12 @@ Partial Public Class frmDataView
             ' Articolo 5 or 6 drops from 20 to 18 characters and every other model gets 16. Moving
             ' it above the table would let the table overwrite it.
             If PublicVar.SysMode = CODICE_INDNomeImmotec Or PublicVar.SysMode = CODICE_StandardImmotec Then
-                If PublicVar.Articolo = 5 Or PublicVar.Articolo = 6 Then PublicVar.MaxCaratteri = 18 Else PublicVar.MaxCaratteri = 16
+                If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3451 Then PublicVar.MaxCaratteri = 18 Else PublicVar.MaxCaratteri = 16
             End If
         ElseIf PublicVar.SysType = COMELBUS Then
             PublicVar.MaxCodice = 9999 ' Indice massimo num. cod.
             PublicVar.MaxPlot = 500 'Indice massimo num. plot.
-            If PublicVar.Articolo = 0 Then
+            If PublicVar.Articolo = Art3350_3352 Then
                 PublicVar.MaxNOMI = 1984 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
                 PublicVar.DoubleLine = True

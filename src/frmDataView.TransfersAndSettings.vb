@@ -439,7 +439,7 @@ Partial Public Class frmDataView
         MaxChPwd = 0
         ' Two-line mode is used for models 0, 5 and 6 on system types 1 and 2, and for model 0 on
         ' system type 0.
-        If (((Articolo = 0 Or Articolo = 5 Or Articolo = 6) And (SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP)) Or (Articolo = 0 And SysType = COMELBUS)) Then
+        If (((Articolo = Art3340_3342 Or Articolo = Art3360 Or Articolo = Art3451) And (SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP)) Or (Articolo = Art3350_3352 And SysType = COMELBUS)) Then
             DoubleLine = True
         Else
             DoubleLine = False
@@ -449,32 +449,32 @@ Partial Public Class frmDataView
         If (SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP) Then
             MaxCodice = 240
             MaxPlot = 500
-            If (Articolo = 0) Then
+            If (Articolo = Art3340_3342) Then
                 MaxNOMI = 1100
                 MaxCaratteri = 18
-            ElseIf (Articolo = 5) Then
+            ElseIf (Articolo = Art3360) Then
                 MaxNOMI = 3500
                 MaxCaratteri = 20
                 MaxPassword = 6000
                 MaxChPwd = 6
-            ElseIf (Articolo = 4) Then
+            ElseIf (Articolo = Art1998_A) Then
                 MaxNOMI = 1500
                 MaxCaratteri = 16
-            ElseIf (Articolo = 2) Then
+            ElseIf (Articolo = Art3072_A) Then
                 MaxNOMI = 999
                 MaxCaratteri = 18
-            ElseIf (Articolo = 3) Then
+            ElseIf (Articolo = Art3070_A) Then
                 MaxNOMI = 1500
                 MaxCaratteri = 18
-            ElseIf (Articolo = 6) Then
+            ElseIf (Articolo = Art3451) Then
                 MaxNOMI = 4000
                 MaxCaratteri = 20
                 MaxPassword = 4000
                 MaxChPwd = 6
-            ElseIf (Articolo = 7) Then
+            ElseIf (Articolo = Art3072_B) Then
                 MaxNOMI = 1400
                 MaxCaratteri = 18
-            ElseIf (Articolo = 8) Then
+            ElseIf (Articolo = Art3070_B) Then
                 MaxNOMI = 1000
                 MaxCaratteri = 18
             Else
@@ -485,7 +485,7 @@ Partial Public Class frmDataView
             ' SysMode 5 or 6 overrides the character limit picked above: 18 for models 5 and 6, 16
             ' for all others.
             If SysMode = CODICE_INDNomeImmotec Or SysMode = CODICE_StandardImmotec Then
-                If Articolo = 5 Or Articolo = 6 Then
+                If Articolo = Art3360 Or Articolo = Art3451 Then
                     MaxCaratteri = 18
                 Else
                     MaxCaratteri = 16
@@ -493,7 +493,7 @@ Partial Public Class frmDataView
             End If
 
             'Disable Upload
-            If Articolo = 4 Then
+            If Articolo = Art1998_A Then
                 Me.ToolBarBtnUpl.Enabled = False
                 Me.mnuUpload.Enabled = False
                 Me.BtnUpload.Enabled = False
@@ -504,7 +504,7 @@ Partial Public Class frmDataView
             End If
 
             ' The password and advanced tabs are enabled only for models 5 and 6.
-            If Articolo = 5 Or Articolo = 6 Then
+            If Articolo = Art3360 Or Articolo = Art3451 Then
                 TabPassword.Enabled = True
                 TabAvanzate.Enabled = True
             Else
@@ -519,7 +519,7 @@ Partial Public Class frmDataView
             MaxCodice = 9999
             MaxPlot = 500
             ' On system type 0, only model 0 allows upload.
-            If (Articolo = 0) Then
+            If (Articolo = Art3350_3352) Then
                 MaxNOMI = 1984
                 MaxCaratteri = 18
                 Me.ToolBarBtnUpl.Enabled = True

@@ -402,7 +402,7 @@ Partial Public Class frmDataView
                         dtName.UtenteColumn.AllowDBNull = False
                         dtName.CodiceColumn.Unique = False
                         dtName.CodiceColumn.AllowDBNull = False
-                        If Articolo = 5 Or Articolo = 6 Then
+                        If Articolo = Art3360 Or Articolo = Art3451 Then
 
                             ' 5. Att., "Elenco Immobili" e Delega
                             dtName.CodiceIndColumn.Unique = False
@@ -422,7 +422,7 @@ Partial Public Class frmDataView
 
                         dtName.CodiceColumn.Unique = False
                         dtName.CodiceColumn.AllowDBNull = False
-                        If Articolo = 5 Or Articolo = 6 Then ' 5. Attach. e Delega: numerazione immobili
+                        If Articolo = Art3360 Or Articolo = Art3451 Then ' 5. Attach. e Delega: numerazione immobili
 
                             dtName.CodiceIndColumn.Unique = False
                         Else
@@ -633,11 +633,11 @@ Partial Public Class frmDataView
                 ' outside SysMode 2.
                 If nRecord > 0 Then 'se ci sono nomi caricati...
                     '   Procedura automatica randomizza dei Nomi 
-                    If Articolo = 0 Or Articolo = 2 Or Articolo = 3 Then
+                    If Articolo = Art3340_3342 Or Articolo = Art3072_A Or Articolo = Art3070_A Then
                         RandomizeNameRecords()
                     End If
                     '   Procedura per l'ordinamento idei Nomi in caso di Bridetia e 5.Attach.
-                    If Articolo = 6 And Not SysMode = CODICE_INDNoNome Then
+                    If Articolo = Art3451 And Not SysMode = CODICE_INDNoNome Then
                         '(se Artcolo =6 sempre Bridetia Mode cioè SysMode <> 2)
                         DatasetSort()
                     End If
@@ -654,7 +654,7 @@ Partial Public Class frmDataView
                 If dtPwd.Count > 0 Then 'se ci sono password caricate...
 
                     '   Procedura per l'ordinamento idei Nomi in caso di Delega
-                    If Articolo = 6 Then
+                    If Articolo = Art3451 Then
                         ' For passwords, Articolo 6 sorts whatever the SysMode.
                         DatasetSort()
                     End If

@@ -76,7 +76,7 @@ Partial Public Class frmSet
             End If
             ' Articles 0, 5 and 6 need no extra message and any other article shows Text103. The
             ' same test is repeated in each Simplebus handler and must be kept in step.
-            If PublicVar.Articolo <> 0 And PublicVar.Articolo <> 5 And PublicVar.Articolo <> 6 Then
+            If PublicVar.Articolo <> Art3340_3342 And PublicVar.Articolo <> Art3360 And PublicVar.Articolo <> Art3451 Then
                 Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
             Else
                 Label6.Text = ""
@@ -273,7 +273,7 @@ Partial Public Class frmSet
             PublicVar.Articolo = CByte(ComboBoxComel.SelectedIndex)
             ' Comelbus has no exemption for articles 5 and 6, so only article 0 clears the
             ' message.
-            If PublicVar.Articolo <> 0 Then
+            If PublicVar.Articolo <> Art3350_3352 Then
                 Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
             Else
                 Label6.Text = ""
@@ -300,7 +300,7 @@ Partial Public Class frmSet
 
     Private Sub ComboBoxComel_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxComel.SelectedIndexChanged
         PublicVar.Articolo = CByte(ComboBoxComel.SelectedIndex)
-        If PublicVar.Articolo <> 0 Then
+        If PublicVar.Articolo <> Art3350_3352 Then
             Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
         Else
             Label6.Text = ""
@@ -394,7 +394,7 @@ Partial Public Class frmSet
     ''' </summary>
     Private Sub RdBtnSbCodIndAlfaNum_Checked_True()
         PublicVar.SysMode = CODICE_INDNoNomeAlfaNum
-        PublicVar.Articolo = 0
+        PublicVar.Articolo = Art3340_3342_AlfaNum
         Label6.Text = ""
         ' Alphanumeric codes use the same combo on Simplebus and Simplebus TOP, unlike the
         ' Standard and Ind modes.
@@ -419,7 +419,7 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbIndNome_Checked_True()
         PublicVar.SysMode = CODICE_INDNome
-        PublicVar.Articolo = 0
+        PublicVar.Articolo = Art3340_3342
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
@@ -454,7 +454,7 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbCodIndAlfaNumNome_Checked_True()
         PublicVar.SysMode = CODICE_INDNomeAlfaNum
-        PublicVar.Articolo = 0
+        PublicVar.Articolo = Art3340_3342_AlfaNum
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
             ComboBoxCodAlfanum.Visible = True
@@ -475,7 +475,7 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbImmotec_Checked_True()
         PublicVar.SysMode = CODICE_StandardImmotec
-        PublicVar.Articolo = 0
+        PublicVar.Articolo = Art3340_3342
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
 
@@ -497,7 +497,7 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbImmotecInd_Checked_True()
         PublicVar.SysMode = CODICE_INDNomeImmotec
-        PublicVar.Articolo = 0
+        PublicVar.Articolo = Art3340_3342
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
 
@@ -520,7 +520,7 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbStandard_Checked_True()
         PublicVar.SysMode = STANDARD
-        PublicVar.Articolo = 0
+        PublicVar.Articolo = Art3340_3342
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
@@ -555,7 +555,7 @@ Partial Public Class frmSet
 
     Private Sub RdBtnSbInd_Checked_True()
         PublicVar.SysMode = CODICE_INDNoNome
-        PublicVar.Articolo = 0
+        PublicVar.Articolo = Art3340_3342
         Label6.Text = ""
         If PublicVar.SysType = SIMPLEBUS Then
             ComboBoxCodAlfanum.Visible = False
@@ -627,7 +627,7 @@ Partial Public Class frmSet
             ComboBoxComel.Visible = False
             ComboBoxComel.Enabled = False
             ViewCorrectBoxSimplebus()
-            If PublicVar.Articolo <> 0 And PublicVar.Articolo <> 5 And PublicVar.Articolo <> 6 Then
+            If PublicVar.Articolo <> Art3340_3342 And PublicVar.Articolo <> Art3360 And PublicVar.Articolo <> Art3451 Then
                 Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
             Else
                 Label6.Text = ""
@@ -637,7 +637,7 @@ Partial Public Class frmSet
 
     Private Sub ComboBoxSimple_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxSimple.SelectedIndexChanged
         PublicVar.Articolo = CByte(ComboBoxSimple.SelectedIndex)
-        If PublicVar.Articolo <> 0 And PublicVar.Articolo <> 5 And PublicVar.Articolo <> 6 Then
+        If PublicVar.Articolo <> Art3340_3342 And PublicVar.Articolo <> Art3360 And PublicVar.Articolo <> Art3451 Then
             Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
         Else
             Label6.Text = ""
@@ -653,23 +653,23 @@ Partial Public Class frmSet
         ' outside 0 to 7 leaves Articolo unchanged.
         Select Case Me.ComboBoxSbTop.SelectedIndex
             Case 0
-                PublicVar.Articolo = 0
+                PublicVar.Articolo = Art3340_3342
             Case 1
-                PublicVar.Articolo = 2
+                PublicVar.Articolo = Art3072_A
             Case 2 ' like 3
-                PublicVar.Articolo = 3
+                PublicVar.Articolo = Art3070_A
             Case 3
-                PublicVar.Articolo = 4
+                PublicVar.Articolo = Art1998_A
             Case 4
-                PublicVar.Articolo = 5 'like 6 name but 5 is for soundproof !! '06/07/2012 soundproof = 5
+                PublicVar.Articolo = Art3360 'like 6 name but 5 is for soundproof !! '06/07/2012 soundproof = 5
             Case 5 'like 7
-                PublicVar.Articolo = 6 'like 7 onoff switch '06/07/2012  onoff = 6
+                PublicVar.Articolo = Art3451 'like 7 onoff switch '06/07/2012  onoff = 6
             Case 6 'like 8
-                PublicVar.Articolo = 7
+                PublicVar.Articolo = Art3072_B
             Case 7
-                PublicVar.Articolo = 8
+                PublicVar.Articolo = Art3070_B
         End Select
-        If PublicVar.Articolo <> 0 And PublicVar.Articolo <> 5 And PublicVar.Articolo <> 6 Then
+        If PublicVar.Articolo <> Art3340_3342 And PublicVar.Articolo <> Art3360 And PublicVar.Articolo <> Art3451 Then
             Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
         Else
             Label6.Text = ""
@@ -681,13 +681,13 @@ Partial Public Class frmSet
         ' 2.
         Select Case Me.ComboBoxSbImmotec.SelectedIndex
             Case 0
-                PublicVar.Articolo = 0
+                PublicVar.Articolo = Art3340_3342
             Case 1
-                PublicVar.Articolo = 5
+                PublicVar.Articolo = Art3360
             Case 2
-                PublicVar.Articolo = 6
+                PublicVar.Articolo = Art3451
         End Select
-        If PublicVar.Articolo <> 0 And PublicVar.Articolo <> 5 And PublicVar.Articolo <> 6 Then
+        If PublicVar.Articolo <> Art3340_3342 And PublicVar.Articolo <> Art3360 And PublicVar.Articolo <> Art3451 Then
             Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
         Else
             Label6.Text = ""
@@ -699,11 +699,11 @@ Partial Public Class frmSet
         ' Articolo, and here only 0 and 5 clear the message.
         Select Case Me.ComboBoxCodAlfanum.SelectedIndex
             Case 0
-                PublicVar.Articolo = 0
+                PublicVar.Articolo = Art3340_3342_AlfaNum
             Case 1
-                PublicVar.Articolo = 5
+                PublicVar.Articolo = Art3360
         End Select
-        If PublicVar.Articolo <> 0 And PublicVar.Articolo <> 5 Then
+        If PublicVar.Articolo <> Art3340_3342_AlfaNum And PublicVar.Articolo <> Art3360 Then
             Label6.Text = PublicVar.Text103(PublicVar.Language) 'article selection message
         Else
             Label6.Text = ""

@@ -116,7 +116,7 @@ Public Class frmUpl
          Return False
       End Try
 
-      If Articolo = 0 Then
+      If Articolo = Art3340_3342 Then
          CommPort.Timeout = 10000
       Else
          CommPort.Timeout = 2000
@@ -276,7 +276,7 @@ Public Class frmUpl
                      Case Asc(CMD_ChCodIndImmotec)
                         SysType = SIMPLEBUS
                         SysMode = CODICE_INDNomeImmotec
-                        If Articolo = 5 Or Articolo = 6 Then
+                        If Articolo = Art3360 Or Articolo = Art3451 Then
                            MaxCaratteri = 18
                         Else
                            MaxCaratteri = 16
@@ -298,7 +298,7 @@ Public Class frmUpl
                      Case Asc(CMD_ChStandardImmotec)
                         SysType = SIMPLEBUS
                         SysMode = CODICE_StandardImmotec
-                        If Articolo = 5 Or Articolo = 6 Then
+                        If Articolo = Art3360 Or Articolo = Art3451 Then
                            MaxCaratteri = 18
                         Else
                            MaxCaratteri = 16
@@ -399,7 +399,7 @@ Public Class frmUpl
                      Case Asc(CMD_ChCodIndImmotec_Top)
                         SysType = SIMPLEBUS_TOP
                         SysMode = CODICE_INDNomeImmotec
-                        If Articolo = 5 Or Articolo = 6 Then
+                        If Articolo = Art3360 Or Articolo = Art3451 Then
                            MaxCaratteri = 18
                         Else
                            MaxCaratteri = 16
@@ -420,7 +420,7 @@ Public Class frmUpl
                      Case Asc(CMD_ChStandardImmotec_Top)
                         SysType = SIMPLEBUS_TOP
                         SysMode = CODICE_StandardImmotec
-                        If Articolo = 5 Or Articolo = 6 Then
+                        If Articolo = Art3360 Or Articolo = Art3451 Then
                            MaxCaratteri = 18
                         Else
                            MaxCaratteri = 16
@@ -888,7 +888,7 @@ endloop1:
                            CaratteriAlfabeto = "null"
                      End Select
                   Case Else
-                     If Articolo = 5 Then
+                     If Articolo = Art3360 Then
                         Select Case frmBuffer(5 + n)
                            Case &HA1
                               CaratteriAlfabeto = ChrW(&H143)
@@ -975,7 +975,7 @@ endloop1:
                            Case Else
                               CaratteriAlfabeto = "null"
                         End Select
-                     ElseIf Articolo = 6 Then
+                     ElseIf Articolo = Art3451 Then
                         Select Case frmBuffer(5 + n)
                            Case &HA1
                               CaratteriAlfabeto = ChrW(&H143)
@@ -1008,7 +1008,7 @@ endloop1:
                            Case Else
                               CaratteriAlfabeto = "null"
                         End Select
-                     ElseIf Articolo = 8 Or Articolo = 7 Then
+                     ElseIf Articolo = Art3070_B Or Articolo = Art3072_B Then
                         Select Case frmBuffer(5 + n)
                            Case &H8E
                               CaratteriAlfabeto = ChrW(&HC4)
