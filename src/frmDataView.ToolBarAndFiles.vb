@@ -230,38 +230,38 @@ Partial Public Class frmDataView
         ' MaxCodice and MaxPlot are 240 and 500 for SysType 1 and 2. SysType 0 raises MaxCodice to
         ' 9999.
         If PublicVar.SysType = SIMPLEBUS Or PublicVar.SysType = SIMPLEBUS_TOP Then
-            PublicVar.MaxCodice = 240 ' Indice massimo num. cod.
-            PublicVar.MaxPlot = 500 ' Indice massimo num. plot.
+            PublicVar.MaxCodice = MaxCodiceSimple ' Indice massimo num. cod.
+            PublicVar.MaxPlot = MaxPlotSimplebus ' Indice massimo num. plot.
             If PublicVar.Articolo = Art3340_3342 Then
-                PublicVar.MaxNOMI = 1100 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3340 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
             ElseIf PublicVar.Articolo = Art3360 Then
-                PublicVar.MaxNOMI = 3500 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3360 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 20 ' Lunghezza del campo Utente
                 PublicVar.MaxChPwd = 6 ' Lunghezza del campo Codice per Password
-                PublicVar.MaxPassword = 6000 ' Num. max. Codici Utente con password associata
+                PublicVar.MaxPassword = MaxPwd3360 ' Num. max. Codici Utente con password associata
             ElseIf PublicVar.Articolo = Art1998_A Then
-                PublicVar.MaxNOMI = 1500 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi1998A 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 16 ' Lunghezza del campo Utente
             ElseIf PublicVar.Articolo = Art3072_A Then
-                PublicVar.MaxNOMI = 999 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3072 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
             ElseIf PublicVar.Articolo = Art3070_A Then
-                PublicVar.MaxNOMI = 1500 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3070 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
             ElseIf PublicVar.Articolo = Art3451 Then
-                PublicVar.MaxNOMI = 4000 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3451 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 20 ' Lunghezza del campo Utente
                 PublicVar.MaxChPwd = 6 ' Lunghezza del campo Codice per Password
-                PublicVar.MaxPassword = 4000 ' Num. max. Codici Utente con password associata
+                PublicVar.MaxPassword = MaxPwd3451 ' Num. max. Codici Utente con password associata
             ElseIf PublicVar.Articolo = Art3072_B Then
-                PublicVar.MaxNOMI = 1400 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3072B 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
             ElseIf PublicVar.Articolo = Art3070_B Then
-                PublicVar.MaxNOMI = 1000 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3070B 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
             Else
-                PublicVar.MaxNOMI = 1200 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomiSimple 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 16 ' Lunghezza del campo Utente
             End If
             ' Runs after the Articolo table on purpose: SysMode 5 and 6 narrow the name field, so
@@ -271,10 +271,10 @@ Partial Public Class frmDataView
                 If PublicVar.Articolo = Art3360 Or PublicVar.Articolo = Art3451 Then PublicVar.MaxCaratteri = 18 Else PublicVar.MaxCaratteri = 16
             End If
         ElseIf PublicVar.SysType = COMELBUS Then
-            PublicVar.MaxCodice = 9999 ' Indice massimo num. cod.
+            PublicVar.MaxCodice = MaxCodiceComelbus ' Indice massimo num. cod.
             PublicVar.MaxPlot = 500 'Indice massimo num. plot.
             If PublicVar.Articolo = Art3350_3352 Then
-                PublicVar.MaxNOMI = 1984 'Indice massimo NOMI
+                PublicVar.MaxNOMI = MaxNomi3350 'Indice massimo NOMI
                 PublicVar.MaxCaratteri = 18 ' Lunghezza del campo Utente
                 PublicVar.DoubleLine = True
             Else

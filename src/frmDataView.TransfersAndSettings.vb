@@ -447,38 +447,38 @@ Partial Public Class frmDataView
         ' For any SysType other than 0, 1 or 2, the name limits and upload buttons keep their
         ' previous values.
         If (SysType = SIMPLEBUS Or SysType = SIMPLEBUS_TOP) Then
-            MaxCodice = 240
-            MaxPlot = 500
+            MaxCodice = MaxCodiceSimple
+            MaxPlot = MaxPlotSimplebus
             If (Articolo = Art3340_3342) Then
-                MaxNOMI = 1100
+                MaxNOMI = MaxNomi3340
                 MaxCaratteri = 18
             ElseIf (Articolo = Art3360) Then
-                MaxNOMI = 3500
+                MaxNOMI = MaxNomi3360
                 MaxCaratteri = 20
-                MaxPassword = 6000
+                MaxPassword = MaxPwd3360
                 MaxChPwd = 6
             ElseIf (Articolo = Art1998_A) Then
-                MaxNOMI = 1500
+                MaxNOMI = MaxNomi1998A
                 MaxCaratteri = 16
             ElseIf (Articolo = Art3072_A) Then
-                MaxNOMI = 999
+                MaxNOMI = MaxNomi3072
                 MaxCaratteri = 18
             ElseIf (Articolo = Art3070_A) Then
-                MaxNOMI = 1500
+                MaxNOMI = MaxNomi3070
                 MaxCaratteri = 18
             ElseIf (Articolo = Art3451) Then
-                MaxNOMI = 4000
+                MaxNOMI = MaxNomi3451
                 MaxCaratteri = 20
-                MaxPassword = 4000
+                MaxPassword = MaxPwd3451
                 MaxChPwd = 6
             ElseIf (Articolo = Art3072_B) Then
-                MaxNOMI = 1400
+                MaxNOMI = MaxNomi3072B
                 MaxCaratteri = 18
             ElseIf (Articolo = Art3070_B) Then
-                MaxNOMI = 1000
+                MaxNOMI = MaxNomi3070B
                 MaxCaratteri = 18
             Else
-                MaxNOMI = 1200
+                MaxNOMI = MaxNomiSimple
                 MaxCaratteri = 16
             End If
 
@@ -516,11 +516,11 @@ Partial Public Class frmDataView
             Me.Text = Text92(Language) + " - " + ComboSimplebus(Articolo) + " - COM" + COMPort.ToString
 
         ElseIf (SysType = COMELBUS) Then
-            MaxCodice = 9999
+            MaxCodice = MaxCodiceComelbus
             MaxPlot = 500
             ' On system type 0, only model 0 allows upload.
             If (Articolo = Art3350_3352) Then
-                MaxNOMI = 1984
+                MaxNOMI = MaxNomi3350
                 MaxCaratteri = 18
                 Me.ToolBarBtnUpl.Enabled = True
                 Me.mnuUpload.Enabled = True
