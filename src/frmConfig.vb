@@ -193,9 +193,9 @@ Public Class frmConfig
             End If
         End If
         If ChkBoxCancNomi.Checked Then
-            PublicVar.UplMode = 1
+            PublicVar.UplMode = UPLwthCANC
         Else
-            PublicVar.UplMode = 0
+            PublicVar.UplMode = UPLwthoCANC
         End If
         PublicVar.MultiDownload = CheckBoxMultiDown.Checked
         ' The ID is stored even when MultiDownload is off. It is read from the text: under Mono
@@ -537,7 +537,7 @@ Public Class frmConfig
             NumericUpDown1.Enabled = False
             NumericUpDown1.Visible = False
         End If
-        If PublicVar.UplMode = 1 Then
+        If PublicVar.UplMode = UPLwthCANC Then
             ChkBoxCancNomi.Checked = True
         Else
             ChkBoxCancNomi.Checked = False

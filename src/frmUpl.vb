@@ -62,17 +62,17 @@ Public Class frmUpl
 
       If PublicVar.GestNames Then
          Select Case UplMode
-            Case 0 'normal Upload
+            Case UPLwthoCANC 'normal Upload
                ch = CMD_UPL
-            Case 1 'cancellativo
+            Case UPLwthCANC 'cancellativo
                ch = CMD_UPLwthCANC
          End Select
 
       ElseIf PublicVar.GestPasswords Then
          Select Case UplMode
-            Case 0 'normal Upload
+            Case UPLwthoCANC 'normal Upload
                ch = CMD_UPL_PWD
-            Case 1 'cancellativo
+            Case UPLwthCANC 'cancellativo
                ch = CMD_UPL_PWDwthCANC
          End Select
       Else
@@ -123,13 +123,13 @@ Public Class frmUpl
       End If
 
       If SysType = COMELBUS And MultiDownload = True Then
-         SendString(Chr(3))
+         SendString(Chr(ETX))
          Thread.Sleep(1000)
       End If
 
       CommPort.ClearInputBuffer()
 
-      SendString(Chr(2) & ch & IndStr & Chr(3))
+      SendString(Chr(STX) & ch & IndStr & Chr(ETX))
 
       If WaitCfg() Then
          CheckComm = True
