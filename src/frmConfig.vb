@@ -286,7 +286,6 @@ Public Class frmConfig
                 Do
                     Descr = "(COM" + CStr(i) + ")"
                     If InStr(mObject("Name"), "Bravotro Digital Directory", CompareMethod.Text) > 0 And InStr(mObject("Name"), Descr, CompareMethod.Text) > 0 Then
-                        Dim interno As String = mObject("Name") & " "
                         Art3360_Com = i
                         RBAutoFind3360.Enabled = True
                         RBAutoFind3360.Text = "COM" + CStr(i) + " " + mObject("Description") + "  " + "Status: " + mObject("Status")

@@ -9,7 +9,6 @@ Partial Public Class frmDataView
 
     Private Sub BtnImportExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImportExcel.Click
 
-        Dim rand As New Random(DateTime.Now.Millisecond)
         Dim Row As DataRow
         Dim nIndex As Integer
         Dim ReadOK As Boolean = True
@@ -119,7 +118,6 @@ Partial Public Class frmDataView
 
     Private Sub BtnImportExcelPwd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImportExcelPwd.Click
 
-        Dim rand As New Random(DateTime.Now.Millisecond)
         Dim Row As DataRow
         Dim ReadOK As Boolean = True
         Dim dlg As New frmExcel(m_SeparatoreElenco)

@@ -151,8 +151,6 @@ Partial Public Class frmDataView
         Dim mess1 As String = Text124(Language)
         Dim strZeri1 As String
         Dim ChechOk As Boolean = True
-        Dim dtOld As DataTable = dtPwd.Clone
-        dtOld.TableName = "CheckValue"
         ' Skips rows whose code equals Text47, with quotes doubled for the filter expression.
         drArr = dtPwd.Select("Codice<>'" & Text47(Language).Replace("'", "''") & "'", "", DataViewRowState.CurrentRows)
 

@@ -75,10 +75,6 @@ Partial Public Class frmDataView
     ''' Filters the typed character by Articolo. Control characters below 32 always pass.
     ''' </summary>
     Private Sub OnPwdDataRowBtnPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim PwdString As String
-
-        PwdString = CampoPwdGridTextBox.Text
-
         Select Case Articolo
             Case Art3360
                 ' Only 0-9, A-F and a-f get through, so the password is hexadecimal.

@@ -558,10 +558,8 @@ Partial Public Class frmDataView
         dtName.BridetiaKeyColumn.Unique = False
         dtName.BridetiaKeyColumn.AllowDBNull = True
 
-        Dim PrimaryKeyColumns() As DataColumn
-        ' PrimaryKeyColumns is never assigned, so this passes Nothing and removes any key set by
-        ' modes 5 or 6.
-        dtName.PrimaryKey = PrimaryKeyColumns
+        ' No primary key: this removes any key set by modes 5 or 6.
+        dtName.PrimaryKey = Nothing
     End Sub
     Public Overridable Function SetColumnPwdProperty(ByVal ShowMsg As Boolean) As Boolean
         'Procedura per impostare le proprietà della tabella Pwd
