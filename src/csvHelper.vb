@@ -11,7 +11,7 @@ Public Class csvHelper
     ''' 1. We create a DataTable<br />
     ''' 2. We loop all the lines of the file, and with the first line read we add a column to the DataTable for every column inside the file<br />
     ''' 3. The columns are named C0, C1, C2... and every line is added as a row</remarks>
-    Function GetDataTabletFromCSVFile(ByVal csv_file_path As String, ByVal SkipFirstLine As Boolean, ByVal Separator As String) As DataTable
+    Function GetDataTableFromCSVFile(ByVal csv_file_path As String, ByVal SkipFirstLine As Boolean, ByVal Separator As String) As DataTable
         Dim csvData As New DataTable
         Try
             ' Any other extension returns an empty table with no message. The case is ignored, as

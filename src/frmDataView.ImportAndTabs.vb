@@ -31,7 +31,7 @@ Partial Public Class frmDataView
                 ' The separator chosen in the dialog is kept so the next import dialog opens with
                 ' it.
                 m_SeparatoreElenco = dlg.SeparatoreElenco
-                Dim Tab As DataTable = oCSV.GetDataTabletFromCSVFile(dlg.TxtBoxFileName.Text, dlg.CBScartaPrimaRiga.Checked, m_SeparatoreElenco)
+                Dim Tab As DataTable = oCSV.GetDataTableFromCSVFile(dlg.TxtBoxFileName.Text, dlg.CBScartaPrimaRiga.Checked, m_SeparatoreElenco)
                 Dim nI As Integer
                 For nI = 0 To Tab.Rows.Count - 1
                     Row = PublicVar.dtName.NewNameRow
@@ -134,7 +134,7 @@ Partial Public Class frmDataView
             Try
                 Dim oCSV As New csvHelper
                 m_SeparatoreElenco = dlg.SeparatoreElenco
-                Dim Tab As DataTable = oCSV.GetDataTabletFromCSVFile(dlg.TxtBoxFileName.Text, dlg.CBScartaPrimaRiga.Checked, m_SeparatoreElenco)
+                Dim Tab As DataTable = oCSV.GetDataTableFromCSVFile(dlg.TxtBoxFileName.Text, dlg.CBScartaPrimaRiga.Checked, m_SeparatoreElenco)
                 Dim nI As Integer
                 For nI = 0 To Tab.Rows.Count - 1
                     Row = PublicVar.dtPwd.NewPasswordRow

@@ -150,7 +150,7 @@ Partial Public Class frmDataView
         Dim ListOfKey As New SortedList
         Dim mess1 As String = Text124(Language)
         Dim strZeri1 As String
-        Dim ChechOk As Boolean = True
+        Dim CheckOk As Boolean = True
         ' Skips rows whose code equals Text47, with quotes doubled for the filter expression.
         drArr = dtPwd.Select("Codice<>'" & Text47(Language).Replace("'", "''") & "'", "", DataViewRowState.CurrentRows)
 
@@ -184,7 +184,7 @@ Partial Public Class frmDataView
                     For jj As Integer = 0 To strZeri1.Length - 1
                         If Not ((strZeri1.Chars(jj) >= "0" And strZeri1.Chars(jj) <= "9") Or _
                                  (strZeri1.Chars(jj) >= "A" And strZeri1.Chars(jj) <= "F")) Then
-                            ChechOk = False
+                            CheckOk = False
                             dr.SetColumnError("Codice", "Password errata")
                             Exit For
                         End If
@@ -193,7 +193,7 @@ Partial Public Class frmDataView
                 If Articolo = Art3451 Then    'scheda temporizzata DEC
                     For jj As Integer = 0 To strZeri1.Length - 1
                         If Not ((strZeri1.Chars(jj) >= "0" And strZeri1.Chars(jj) <= "9")) Then
-                            ChechOk = False
+                            CheckOk = False
                             dr.SetColumnError("Codice", "Password errata")
                             Exit For
                         End If
@@ -202,13 +202,13 @@ Partial Public Class frmDataView
                 ' Length must be 1 to MaxChPwd. Once an earlier row has failed, a valid row keeps
                 ' any errors it already had.
                 If strZeri1.Length > MaxChPwd Or strZeri1.Length = 0 Then
-                    ChechOk = False
+                    CheckOk = False
                     dr.SetColumnError("Codice", "Password errata")
                 Else
-                    If ChechOk Then dr.ClearErrors()
+                    If CheckOk Then dr.ClearErrors()
                 End If
             Else
-                ChechOk = False
+                CheckOk = False
                 dr.SetColumnError("Codice", "Codice mancante")
             End If
             ' Counts null-code rows too, so Ir stays equal to the drArr index.
@@ -216,15 +216,15 @@ Partial Public Class frmDataView
         Next
         ' When all rows pass but the table is empty, the grid is only refreshed and True is
         ' returned.
-        If ChechOk And dtPwd.Count > 0 Then
+        If CheckOk And dtPwd.Count > 0 Then
             For Each dr In drArr
                 dr.ClearErrors()
             Next
         Else
             DataGridPwd.Refresh()
-            If Not ChechOk Then MsgBox(Text127(Language), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Application.ProductName)
+            If Not CheckOk Then MsgBox(Text127(Language), MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Application.ProductName)
         End If
-        Return ChechOk
+        Return CheckOk
     End Function
 
     Private Sub DataGridPwd_CurrentCellChanged(sender As System.Object, e As System.EventArgs) Handles DataGridPwd.CurrentCellChanged
