@@ -179,7 +179,7 @@ Public Class frmUpl
                End If
 
                For ris = 0 To i - 1
-                  If RxBuffer(ris) = 2 Then
+                  If RxBuffer(ris) = STX Then
                      TotalAck = 0
                      For FrmTotalAck = 0 To i - ris
                         frmBuffer(FrmTotalAck) = RxBuffer(ris + FrmTotalAck)
@@ -189,7 +189,7 @@ Public Class frmUpl
                   End If
                Next
 
-               If (frmBuffer(4) = 3) Then
+               If (frmBuffer(4) = ETX) Then
 
                   Select Case frmBuffer(1)
 
@@ -483,7 +483,7 @@ Public Class frmUpl
                End If
 
                For ris = 0 To i - 1
-                  If RxBuffer(ris) = 2 Then
+                  If RxBuffer(ris) = STX Then
                      TotalAck = 0
                      For FrmTotalAck = 0 To i - ris
                         frmBuffer(FrmTotalAck) = RxBuffer(ris + FrmTotalAck)
@@ -493,8 +493,8 @@ Public Class frmUpl
                   End If
                Next
 
-               If (frmBuffer(3) = 3) Then
-                  If frmBuffer(0) = 2 And frmBuffer(3) = 3 Then
+               If (frmBuffer(3) = ETX) Then
+                  If frmBuffer(0) = STX And frmBuffer(3) = ETX Then
 
                      nByteRx = 9
                      If frmBuffer(1) = &HF3 Then frmBuffer(1) = &H3
@@ -565,12 +565,12 @@ Public Class frmUpl
             End If
 
             For ris = 0 To i - 1
-               If RxBuffer(ris) = 2 Then
+               If RxBuffer(ris) = STX Then
                   TotalAck = 0
                   For FrmTotalAck = 0 To i - ris
                      FrameBuffer(FrmTotalAck) = RxBuffer(ris + FrmTotalAck)
                      TotalAck = TotalAck + 1
-                     If RxBuffer(ris + FrmTotalAck) = 3 Then
+                     If RxBuffer(ris + FrmTotalAck) = ETX Then
                         GoTo endloop
                      End If
                   Next
@@ -580,7 +580,7 @@ Public Class frmUpl
 
 endloop:
             If TotalAck > 0 Then
-               If FrameBuffer(TotalAck - 1) = 3 Then
+               If FrameBuffer(TotalAck - 1) = ETX Then
                   If Chr(FrameBuffer(1)) = CMD_NOME Or Chr(FrameBuffer(1)) = CMD_FINE Or Chr(FrameBuffer(32)) = CMD_FINE Then
 
                      WaitNameString = True
@@ -632,12 +632,12 @@ endloop:
             End If
 
             For ris = 0 To i - 1
-               If RxBuffer(ris) = 2 Then
+               If RxBuffer(ris) = STX Then
                   TotalAck = 0
                   For FrmTotalAck = 0 To i - ris
                      FrameBuffer(FrmTotalAck) = RxBuffer(ris + FrmTotalAck)
                      TotalAck = TotalAck + 1
-                     If RxBuffer(ris + FrmTotalAck) = 3 Then
+                     If RxBuffer(ris + FrmTotalAck) = ETX Then
                         GoTo endloop1
                      End If
                   Next
@@ -647,7 +647,7 @@ endloop:
 
 endloop1:
             If TotalAck > 0 Then
-               If FrameBuffer(TotalAck - 1) = 3 Then
+               If FrameBuffer(TotalAck - 1) = ETX Then
 
                   If Chr(FrameBuffer(1)) = CMD_PWD Or Chr(FrameBuffer(1)) = CMD_FINE Or Chr(FrameBuffer(32)) = CMD_FINE Then
                      WaitPasswordString = True
