@@ -221,13 +221,9 @@ Public Class frmDwld
         EraseRubr = Nothing
 
         Dim cb(0 To 100) As Integer
-        For Each c As Integer In cb
-        Next
         i = 0
 
         Dim strBufferRx(0 To 100) As Integer
-        For Each d As Integer In strBufferRx
-        Next
         nPos = 0
 
         'attesa della risposta
@@ -242,7 +238,7 @@ Public Class frmDwld
                 End If
 
                 For j As Integer = 0 To i - 1
-                    If cb(j) = 2 Then
+                    If cb(j) = PublicVar.STX Then
                         nPos = 0
                         For k As Integer = 0 To i - j
                             strBufferRx(k) = cb(j + k)
@@ -252,17 +248,17 @@ Public Class frmDwld
                     End If
                 Next
 
-                If strBufferRx(2) = 3 Then
-                    If strBufferRx(1) = 6 Then  'risposta ok dalla periferica
+                If strBufferRx(2) = PublicVar.ETX Then
+                    If strBufferRx(1) = ACK Then  'risposta ok dalla periferica
                         WaitAnswer = True
                         Exit While
-                    ElseIf strBufferRx(1) = 7 Then  'risposta di errore dalla periferica
+                    ElseIf strBufferRx(1) = NACK Then  'risposta di errore dalla periferica
                         WaitAnswer = Nothing
                         Exit While
-                    ElseIf strBufferRx(1) = 8 Then
+                    ElseIf strBufferRx(1) = NoEMPTY Then
                         CommPort.Close()
                         nByte = MsgBox(Text88(Language), MsgBoxStyle.YesNo, System.Windows.Forms.Application.ProductName)
-                        If nByte = 6 Then
+                        If nByte = MsgBoxResult.Yes Then
                             EraseRubr = True
                             WaitAnswer = True
                             Exit While
@@ -270,10 +266,10 @@ Public Class frmDwld
                             WaitAnswer = True
                             Exit While
                         End If
-                    ElseIf strBufferRx(1) = 9 Then
+                    ElseIf strBufferRx(1) = NoEMPTY2 Then
                         CommPort.Close()
                         nByte = MsgBox(Text88(Language), MsgBoxStyle.YesNo, System.Windows.Forms.Application.ProductName)
-                        If nByte = 6 Then
+                        If nByte = MsgBoxResult.Yes Then
                             EraseRubr = True
                             WaitAnswer = True
                             Exit While
